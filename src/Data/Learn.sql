@@ -1,0 +1,7 @@
+-- Learn.MDB: what the user teaches; ID is the key the command builder updates by.
+
+CREATE TABLE tblSentence (ID INTEGER PRIMARY KEY AUTOINCREMENT, Word TEXT NOT NULL, ReplyID INTEGER NOT NULL, ReplyExtend TEXT NOT NULL DEFAULT 'X', Rude BOOLEAN NOT NULL DEFAULT 0, OriginalInput TEXT NOT NULL DEFAULT '');
+CREATE TABLE tblReply (ID INTEGER PRIMARY KEY AUTOINCREMENT, ReplyID INTEGER NOT NULL, ReplyText TEXT NOT NULL, Category INTEGER NOT NULL DEFAULT 1, CondRude INTEGER NOT NULL DEFAULT 0, CondYesID INTEGER NOT NULL DEFAULT 0, CondNoID INTEGER NOT NULL DEFAULT 0, CondWhyID INTEGER NOT NULL DEFAULT 0, CondDoubtID INTEGER NOT NULL DEFAULT 0, CondElaborateID INTEGER NOT NULL DEFAULT 0, CondWordSeekID INTEGER NOT NULL DEFAULT 0, Animation TEXT NOT NULL DEFAULT 'X');
+
+INSERT INTO tblReply (ReplyID, ReplyText) VALUES (1001, 'My best friend is you, {name}!');
+INSERT INTO tblSentence (Word, ReplyID, OriginalInput) VALUES ('who is your best friend', 1001, 'Who is your best friend?');

@@ -1,0 +1,120 @@
+Imports System.Reflection
+Imports Mono.Data.Sqlite
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Fresh data for each test, and a timer that answers the modal dialogs a test opens.
+''' </summary>
+Public Module TestHelpers
+
+    ''' <summary>
+    ''' A new folder holding the shipped databases, made from their SQL, and data files; pstrDir
+    ''' points at it.
+    ''' </summary>
+    Public Function UseNewData() As String
+        ' The test runner's domain names its folder with no separator at the end, unlike the
+        ' program's own start, and the program joins file names to that folder directly.
+        Dim objSetup As AppDomainSetup = GetType(AppDomain).GetProperty("SetupInformationNoCopy", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(AppDomain.CurrentDomain)
+        If Not objSetup.ApplicationBase.EndsWith("/") Then objSetup.ApplicationBase &= "/"
+        Dim strDir As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName()) & Path.DirectorySeparatorChar
+        Directory.CreateDirectory(strDir)
+        For Each strName As String In {"Resource", "Reply", "Learn"}
+            Using objConnection As New SqliteConnection("Data Source=" & strDir & strName & ".MDB")
+                objConnection.Open()
+                Using objCommand As New SqliteCommand(File.ReadAllText(AppDomain.CurrentDomain.BaseDirectory & strName & ".sql"), objConnection)
+                    objCommand.ExecuteNonQuery()
+                End Using
+            End Using
+        Next
+        For Each strFile As String In Directory.GetFiles(AppDomain.CurrentDomain.BaseDirectory, "*.txt")
+            File.Copy(strFile, strDir & Path.GetFileName(strFile))
+        Next
+        pstrDir = strDir
+        Return strDir
+    End Function
+
+    Public Function GetField(ByVal vobjTarget As Object, ByVal vstrName As String) As Object
+        Return vobjTarget.GetType().GetField(vstrName, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(vobjTarget)
+    End Function
+
+    Public Sub SetField(ByVal vobjTarget As Object, ByVal vstrName As String, ByVal vobjValue As Object)
+        vobjTarget.GetType().GetField(vstrName, BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(vobjTarget, vobjValue)
+    End Sub
+
+    Public Sub CallPrivate(ByVal vobjTarget As Object, ByVal vstrName As String, ByVal ParamArray vaobjArgs() As Object)
+        vobjTarget.GetType().GetMethod(vstrName, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(vobjTarget, vaobjArgs)
+    End Sub
+
+    ''' <summary>
+    ''' The text a dialog shows: a message box's message, else the form's caption.
+    ''' </summary>
+    Public Function DialogText(ByVal vobjForm As Form) As String
+        Dim objField As FieldInfo = vobjForm.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+        If objField Is Nothing Then Return vobjForm.Text
+        Return objField.GetValue(vobjForm)
+    End Function
+
+    ''' <summary>
+    ''' Runs vobjAction while a timer hands each new modal dialog, newest first, to vobjAnswer,
+    ''' and returns the texts of the dialogs it saw.
+    ''' </summary>
+    Public Function WithDialogs(ByVal vobjAction As Action, ByVal vobjAnswer As Action(Of Form)) As List(Of String)
+        Dim lstSeen As New List(Of String)
+        Dim objAnswered As New HashSet(Of Form)
+        Dim objTimer As New Timer With {.Interval = 50}
+        AddHandler objTimer.Tick,
+            Sub()
+                Dim objForm As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Modal AndAlso Not objAnswered.Contains(f))
+                If objForm Is Nothing Then Exit Sub
+                objAnswered.Add(objForm)
+                lstSeen.Add(DialogText(objForm))
+                vobjAnswer(objForm)
+            End Sub
+        objTimer.Start()
+        Try
+            vobjAction()
+        Finally
+            objTimer.Dispose()
+        End Try
+        Return lstSeen
+    End Function
+
+    ''' <summary>
+    ''' Answers every dialog with the same result.
+    ''' </summary>
+    Public Function WithDialogs(ByVal vobjAction As Action, ByVal vobjResult As DialogResult) As List(Of String)
+        Return WithDialogs(vobjAction, Sub(f) f.DialogResult = vobjResult)
+    End Function
+
+    Public Function FindControl(Of T As Control)(ByVal vobjParent As Control) As T
+        For Each objControl As Control In vobjParent.Controls
+            If TypeOf objControl Is T Then Return objControl
+            Dim objFound As T = FindControl(Of T)(objControl)
+            If objFound IsNot Nothing Then Return objFound
+        Next
+        Return Nothing
+    End Function
+
+    ''' <summary>
+    ''' A main form on fresh data, loaded as LoadSettings does, with the user's name set.
+    ''' </summary>
+    Public Function NewChat() As frmMain
+        UseNewData()
+        Dim frm As New frmMain
+        frm.LoadSettings()
+        SetField(frm, "mstrUserName", "Ann")
+        Return frm
+    End Function
+
+    ''' <summary>
+    ''' Types a line and presses Enter, and returns what the chat gained.
+    ''' </summary>
+    Public Function Say(ByVal vfrm As frmMain, ByVal vstrLine As String) As String
+        Dim intStart As Integer = vfrm.txtChat.Text.Length
+        vfrm.txtInput.Text = vstrLine
+        CallPrivate(vfrm, "txtInput_KeyUp", vfrm.txtInput, New KeyEventArgs(Keys.Enter))
+        Return vfrm.txtChat.Text.Substring(intStart)
+    End Function
+
+End Module
