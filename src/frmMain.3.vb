@@ -93,10 +93,11 @@ Partial Public Class frmMain
             End If
 
             If blnfound = True Then
-                ' A repeated name does not set mblnReply, so the sentence still runs through the
-                ' reply stages below.
+                ' A repeated name is answered as already known and ends this sentence too.
                 If strUName = mstrUserName Then
                     mstrReply = "You are already currently known to me as '" & mstrUserName & "'. I already knew that!"
+                    mblnReply = True
+                    GoTo NEXTSENTENCE
                 Else
                     mstrUserName = strUName
 

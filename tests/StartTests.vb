@@ -9,14 +9,8 @@ Public Class StartTests
         Dim lstSeen As List(Of String) = WithDialogs(
             Sub() frm.Show(),
             Sub(f)
-                Dim txtName As TextBox = FindControl(Of TextBox)(f)
-                If txtName Is Nothing Then
-                    f.DialogResult = DialogResult.OK
-                Else
-                    txtName.Text = astrNames(intName)
-                    intName += 1
-                    f.Controls.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
-                End If
+                If FindControl(Of TextBox)(f) IsNot Nothing Then intName += 1
+                AnswerName(f, astrNames(intName - 1))
             End Sub)
         Assert.Contains("Surely you should have a name, even a nick name will do", lstSeen)
         Assert.Equal(2, intName)

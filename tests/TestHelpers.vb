@@ -97,13 +97,25 @@ Public Module TestHelpers
     End Function
 
     ''' <summary>
-    ''' A main form on fresh data, loaded as LoadSettings does, with the user's name set.
+    ''' Types vstrName into the name prompt and clicks OK; any other dialog is answered OK.
+    ''' </summary>
+    Public Sub AnswerName(ByVal vobjForm As Form, ByVal vstrName As String)
+        Dim txtName As TextBox = FindControl(Of TextBox)(vobjForm)
+        If txtName Is Nothing Then
+            vobjForm.DialogResult = DialogResult.OK
+        Else
+            txtName.Text = vstrName
+            vobjForm.Controls.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The main form on fresh data, started as the program starts it, with the user's name Ann.
     ''' </summary>
     Public Function NewChat() As frmMain
         UseNewData()
         Dim frm As New frmMain
-        frm.LoadSettings()
-        SetField(frm, "mstrUserName", "Ann")
+        WithDialogs(Sub() frm.Show(), Sub(f) AnswerName(f, "Ann"))
         Return frm
     End Function
 
