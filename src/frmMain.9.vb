@@ -966,6 +966,60 @@ Partial Public Class frmMain
 
 
     ''' <summary>
+    ''' Opens the reply suggestion with this turn's input, as btnTeach_Click opens frmTeach.
+    ''' </summary>
+    Private Sub btnEmail_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnEmail.Click
+        Dim fSuggest As New frmSuggestReply
+        fSuggest.ShowDialog(mstrUserInput, mstrFilterInput)
+    End Sub
+
+    Private Sub btnEmailLearn_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnEmailLearn.Click
+        Dim fSend As New frmSendFile
+        fSend.ShowDialog()
+    End Sub
+
+    Private Sub btnAbout_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnAbout.Click
+        clsGlassBox.ShowMessage(mstrAbout & vbNewLine & vbNewLine & "Brain rating: " & mintBrainRating, "About " & mstrCompName, MessageBoxIcon.Information, MessageBoxButtons.OK, MessageBoxDefaultButton.Button1)
+    End Sub
+
+    ''' <summary>
+    ''' A new session asks for the name again, as frmMain_Load's restart does.
+    ''' </summary>
+    Private Sub btnRestart_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnRestart.Click
+        Application.Restart()
+    End Sub
+
+    Private mintSettingsGrowth As Integer = 0               'How far btnSettings grew the window
+
+    ''' <summary>
+    ''' The first click shows the debug info, the reply mode and the teach and email tools, and the
+    ''' window grows to show them; the next click hides them and the window shrinks back.
+    ''' </summary>
+    Private Sub btnSettings_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnSettings.Click
+        Dim blnShow As Boolean = Not txtDebug.Visible
+        For Each ctlOption As Control In New Control() {Label3, txtDebug, GroupBox1, radStandard, btnTeach, btnEditReply, btnEmail, btnEmailLearn}
+            ctlOption.Visible = blnShow
+        Next
+        ' The input box is anchored to the bottom, so it keeps its height while the window changes.
+        Dim intInputHeight As Integer = txtInput.Height
+        If blnShow Then
+            mintSettingsGrowth = Max(0, txtDebug.Bottom + txtDebug.Margin.Bottom - ClientSize.Height)
+            Me.Height += mintSettingsGrowth
+        Else
+            Me.Height -= mintSettingsGrowth
+        End If
+        txtInput.Height = intInputHeight
+    End Sub
+
+    Private Sub GroupBox1_Enter(ByVal sender As Object, ByVal e As EventArgs) Handles GroupBox1.Enter
+
+    End Sub
+
+    Private Sub Label3_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Label3.Click
+
+    End Sub
+
+    ''' <summary>
     ''' Handles all five mode radios. CheckedChanged also fires for the radio being cleared, so the
     ''' mode comes from whichever radio is checked rather than from sender. Values 1 to 4 match the
     ''' category codes in SearchTopic; 5 means all.
