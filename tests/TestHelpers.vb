@@ -69,7 +69,9 @@ Public Module TestHelpers
                 If objForm Is Nothing Then Exit Sub
                 objAnswered.Add(objForm)
                 lstSeen.Add(DialogText(objForm))
-                vobjAnswer(objForm)
+                ' Answered from the message loop, not inside Tick: a timer does not tick again
+                ' while its own Tick runs, and the answer may open further dialogs.
+                objForm.BeginInvoke(vobjAnswer, objForm)
             End Sub
         objTimer.Start()
         Try
@@ -127,6 +129,30 @@ Public Module TestHelpers
         vfrm.txtInput.Text = vstrLine
         CallPrivate(vfrm, "txtInput_KeyUp", vfrm.txtInput, New KeyEventArgs(Keys.Enter))
         Return vfrm.txtChat.Text.Substring(intStart)
+    End Function
+
+    ''' <summary>
+    ''' Answers Yes (OK where that is the only button), and picks vstrFolder in a folder browser.
+    ''' </summary>
+    Public Sub AnswerYes(ByVal vobjForm As Form, ByVal vstrFolder As String)
+        Dim objOwner As FieldInfo = vobjForm.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance)
+        If objOwner Is Nothing Then
+            vobjForm.DialogResult = DialogResult.Yes
+        Else
+            DirectCast(objOwner.GetValue(vobjForm), FolderBrowserDialog).SelectedPath = vstrFolder
+            vobjForm.Controls.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The rows of a table of the test's Learn.MDB.
+    ''' </summary>
+    Public Function LearnRows(ByVal vstrTable As String) As DataRowCollection
+        Dim objTable As New DataTable
+        Using objAdapter As New SqliteDataAdapter("SELECT * FROM " & vstrTable & " ORDER BY ID", "Data Source=" & pstrDir & "Learn.MDB")
+            objAdapter.Fill(objTable)
+        End Using
+        Return objTable.Rows
     End Function
 
 End Module
