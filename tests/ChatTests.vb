@@ -10,6 +10,17 @@ Public Class ChatTests
         Return astrLines.Last()
     End Function
 
+    ''' <summary>
+    ''' How many different answers a line gets when said vintTries times.
+    ''' </summary>
+    Private Function DistinctReplies(ByVal vstrInput As String, ByVal vintTries As Integer) As Integer
+        Dim lstReplies As New HashSet(Of String)
+        For intTry As Integer = 1 To vintTries
+            lstReplies.Add(Say(mfrm, vstrInput))
+        Next
+        Return lstReplies.Count
+    End Function
+
     <Theory>
     <InlineData("who is your best friend", "LearnBase[1001]", "My best friend is you, Ann!")>
     <InlineData("hello", "ExactWord[100]", "Ann")>
@@ -66,11 +77,7 @@ Public Class ChatTests
 
     <Fact>
     Public Sub OneOfSeveralRepliesIsPicked()
-        Dim lstReplies As New HashSet(Of String)
-        For intTry As Integer = 1 To 30
-            lstReplies.Add(Say(mfrm, "hello"))
-        Next
-        Assert.Equal(3, lstReplies.Count)
+        Assert.Equal(3, DistinctReplies("hello", 30))
     End Sub
 
     <Fact>
@@ -95,11 +102,7 @@ Public Class ChatTests
             objCase.Item1.Checked = False
         Next
         mfrm.radAll.Checked = True
-        Dim lstReplies As New HashSet(Of String)
-        For intTry As Integer = 1 To 40
-            lstReplies.Add(Say(mfrm, "joke"))
-        Next
-        Assert.Equal(4, lstReplies.Count)
+        Assert.Equal(4, DistinctReplies("joke", 40))
     End Sub
 
     <Fact>

@@ -34,14 +34,6 @@ Public Module TestHelpers
         Return strDir
     End Function
 
-    Public Function GetField(ByVal vobjTarget As Object, ByVal vstrName As String) As Object
-        Return vobjTarget.GetType().GetField(vstrName, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(vobjTarget)
-    End Function
-
-    Public Sub SetField(ByVal vobjTarget As Object, ByVal vstrName As String, ByVal vobjValue As Object)
-        vobjTarget.GetType().GetField(vstrName, BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(vobjTarget, vobjValue)
-    End Sub
-
     Public Sub CallPrivate(ByVal vobjTarget As Object, ByVal vstrName As String, ByVal ParamArray vaobjArgs() As Object)
         vobjTarget.GetType().GetMethod(vstrName, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(vobjTarget, vaobjArgs)
     End Sub
