@@ -24,6 +24,9 @@ Public Class clsEmail
             MessageBox.Show(ex.Message)
             pblnEmailSuccess = False
             Exit Sub
+        Finally
+            ' Closes the attached files; Mono's MailMessage.Dispose leaves them open.
+            ObjEmail.Attachments.Dispose()
         End Try
         ' Reached only when Send did not throw, because the Catch exits first.
         pblnEmailSuccess = True
