@@ -762,7 +762,7 @@ Partial Public Class frmMain
                         ' the words after the first two. mblnReply stays False, so the later
                         ' checks see a non-empty mstrReply and jump to PROCESS_ASK_END, where
                         ' mintReplyNotFound goes up a second time. STANDARDREPLY is then skipped
-                        ' because mstrReply is no longer empty.
+                        ' because mstrReply is no longer empty, and the echo is kept as the reply.
                         If mblnReply = False Then
                             mintReplyNotFound = mintReplyNotFound + 1
                             ' Needs at least one word after the two-word opener. With exactly "can
@@ -990,10 +990,12 @@ PROCESS_ASK_END:
                 Return
             End If
 
-            ' Only fills in a standard reply when nothing has set reply text yet, so the "can i"
-            ' echo reply is kept.
+            ' Only fills in a standard reply when nothing has set reply text yet. Reply text already
+            ' set, such as the "can i" echo, is marked as the sentence's answer so it is kept.
             If mstrReply = "" Then
                 STANDARDREPLY()
+            Else
+                mblnReply = True
             End If
             ' Logs the miss together with the current reply ID.
             mstrDisplayAllType = mstrDisplayAllType & "NotFoundAsk" & "[" & mintReplyID & "]"

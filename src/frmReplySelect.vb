@@ -58,6 +58,7 @@ Public Class frmReplySelect
                     item.Text = dr("ReplyID")
                     item.SubItems.Add(dr("ReplyText"))
                     item.SubItems.Add(dr("Category"))
+                    item.SubItems.Add(dr("CondRude"))
                     item.SubItems.Add(dr("CondYesID"))
                     item.SubItems.Add(dr("CondNoID"))
                     item.SubItems.Add(dr("CondWhyID"))

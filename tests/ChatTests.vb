@@ -32,6 +32,7 @@ Public Class ChatTests
     <InlineData("computer games are fun", "ContainWords[109]", "Do computers worry you?")>
     <InlineData("what is your name", "ASKWHAT[128]", "My name is Robby.")>
     <InlineData("can you dance", "ASKCANYOU[125]", "I cannot dance, I have no legs.")>
+    <InlineData("can i help you", "NotFoundAsk[", "Probably you can help me, if you tried hard enough.")>
     <InlineData("why am i sad", "ASKWHYSELF[136]", "Perhaps you are sad because you need a friend.")>
     <InlineData("tell me about yourself", "ASKTELLMEABOUT[137]", "I am Robby, a robot who lives in Global City.")>
     <InlineData("i like music", "Person[145]", "Music is wonderful. Do you play an instrument?")>

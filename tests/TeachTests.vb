@@ -150,10 +150,14 @@ Public Class TeachTests
         Dim frmEditor As frmReplyCreate = ShowEditor()
         frmEditor.btnAddNewID.PerformClick()
         frmEditor.txtReply.Text = "A newer reply"
+        frmEditor.txtCondRude.Text = "1"
+        frmEditor.txtCondYes.Text = "500"
         SaveReply(frmEditor)
         Dim frm As New frmReplySelect
         frm.Show()
         Assert.Equal({"1002", "1001"}, frm.LvReply.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text))
+        Dim objColumns As ListView.ColumnHeaderCollection = frm.LvReply.Columns
+        Assert.Equal({"CondRude", "1", "YesID", "500"}, {objColumns(3).Text, frm.LvReply.Items(0).SubItems(3).Text, objColumns(4).Text, frm.LvReply.Items(0).SubItems(4).Text})
         frm.LvReply.Items(1).Selected = True
         Assert.Equal("Possible replies under selected ID:" & vbCrLf & "[Category]: Standard" & vbCrLf & "My best friend is you, {name}!" & vbCrLf & vbCrLf, frm.txtReplyDetail.Text)
         Assert.Equal("Records found:1", frm.lblTotalRecord.Text)
