@@ -99,7 +99,7 @@ Partial Public Class frmMain
         mastrCorrect(0) = "i'm" : mastrCorrectConvert(0) = "i am"
         mastrCorrect(1) = "i've" : mastrCorrectConvert(1) = "i have"
         mastrCorrect(2) = "i'hv" : mastrCorrectConvert(2) = "i have"
-        mastrCorrect(3) = "me'll" : mastrCorrectConvert(3) = "i will"
+        mastrCorrect(3) = "i'll" : mastrCorrectConvert(3) = "i will"
         mastrCorrect(4) = "me'm" : mastrCorrectConvert(4) = "i am"
         mastrCorrect(5) = "me've" : mastrCorrectConvert(5) = "i have"
         mastrCorrect(6) = "me'hv" : mastrCorrectConvert(6) = "i have"
@@ -125,7 +125,7 @@ Partial Public Class frmMain
         mastrCorrect2(0) = "no!" : mastrCorrect2Convert(0) = " "
         mastrCorrect2(1) = "yes!" : mastrCorrect2Convert(1) = " "
         mastrCorrect2(2) = "no i " : mastrCorrect2Convert(2) = "i "
-        mastrCorrect2(3) = "yes i" : mastrCorrect2Convert(3) = "i "
+        mastrCorrect2(3) = "yes i " : mastrCorrect2Convert(3) = "i "
         mastrCorrect2(4) = "because" : mastrCorrect2Convert(4) = " "
         mastrCorrect2(5) = "ok " : mastrCorrect2Convert(5) = " "
         mastrCorrect2(6) = "okay " : mastrCorrect2Convert(6) = " "
@@ -151,9 +151,10 @@ Partial Public Class frmMain
     Sub LoadSettings()
         ' Settings.txt comes from the executable's folder, while the database and KeywordReply.txt
         ' come from pstrDir.
-        Dim srReadFile As New StreamReader(AppDomain.CurrentDomain.BaseDirectory & "Settings.txt")
+        Dim srReadFile As StreamReader
 
         Try
+            srReadFile = New StreamReader(AppDomain.CurrentDomain.BaseDirectory & "Settings.txt")
             ' The first line is skipped. The second must read True or False, since it is converted
             ' to the Boolean that decides whether the log is written on exit.
             srReadFile.ReadLine()
@@ -222,13 +223,14 @@ Partial Public Class frmMain
     End Sub
 
     Sub LoadStatistics()
-        Dim srReadFile As New StreamReader(pstrDir & "KeywordReply.txt")
+        Dim srReadFile As StreamReader
         Dim intTotal As Integer
         Dim intRude As Integer
         Dim intHumour As Integer
         Dim intWisdom As Integer
 
         Try
+            srReadFile = New StreamReader(pstrDir & "KeywordReply.txt")
             ' The first line is skipped, then four lines are read in fixed order: total, rude,
             ' humour and wisdom. Each must hold a whole number, and only a missing file is handled
             ' here.

@@ -451,15 +451,14 @@ NEXTSENTENCE:
         For intWordLoop8 = 0 To mastrWord.GetUpperBound(0)
             PROCESSWORD(intWordLoop8, 9) 'PROCESS TRAILING WORD EXCLUDING SPACES
         Next
-        ' Needs two or more words. Only the second word of an adjacent pair is blanked, and the
-        ' blank then fails to match the next word, so "very very very" becomes "very", " ",
-        ' "very".
+        ' Needs two or more words. The first word of an adjacent pair is blanked, so the last copy
+        ' of a run is kept: "very very very" becomes " ", " ", "very".
         If mastrWord.GetUpperBound(0) > 0 Then
 
             Dim intCount8 As Integer
             For intCount8 = 0 To mastrWord.GetUpperBound(0) - 1
                 If mastrWord(intCount8) = mastrWord(intCount8 + 1) Then
-                    mastrWord(intCount8 + 1) = " "
+                    mastrWord(intCount8) = " "
                 End If
             Next
         End If

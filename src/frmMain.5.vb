@@ -370,7 +370,7 @@ FinalScreening:
                 RaiseNewTopic()
             End If
 
-            If mblnRaiseNewTopic = False Then mstrDisplayAllType = "Start&EndWithWords" & "[" & mintReplyID & "]" Else mblnRaiseNewTopic = False
+            If mblnRaiseNewTopic = False Then mstrDisplayAllType = mstrDisplayAllType & "Start&EndWithWords" & "[" & mintReplyID & "]" Else mblnRaiseNewTopic = False
         End If
 
     End Sub
@@ -462,7 +462,7 @@ FinalScreening:
                 Else
                     mstrDisplayAllType = mstrDisplayAllType & "ContainWords-Supercede(EndWith)" & "[" & mintReplyID & "]"
                 End If
-
+            Else
                 mblnRaiseNewTopic = False
             End If
 

@@ -395,6 +395,7 @@ Continue1:
                             If mstrFilterInput = OleDbReader.Item("Word") Then
                                 If OleDbReader.Item("RankRate") > inthighestRank Then
                                     blnhighestFound = True
+                                    mblnWordSeek = True
                                     inthighestRank = OleDbReader.Item("RankRate")
                                     mintReplyID = OleDbReader.Item("ReplyID")
                                     mstrReplyExtend = OleDbReader.Item("ReplyExtend")

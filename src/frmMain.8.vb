@@ -57,7 +57,7 @@ Partial Public Class frmMain
                 ' example gives " my dog is sick ", which is later conjugated to "your dog is
                 ' sick".
                 Dim strwork As String = " " & Mid(strTemp, Len(mstrTopicExtract) + 2, Len(strTemp) - 1) & " " 'Trimming removed to satisfy reply format
-                If strwork = " " Then
+                If Trim(strwork) = "" Then
                     mstrTopicExtract = "X"
                     mstrTopicExtract2 = "X"
                 Else
@@ -67,12 +67,13 @@ Partial Public Class frmMain
                     ' " i am " is swapped before " i " so "i am" becomes "you are" and never "you
                     ' am". The phrase is padded with spaces so whole-word patterns also match its
                     ' first and last word, and the case-sensitive Replace only swaps lower-case
-                    ' forms.
-                    mstrTopicExtract2 = mstrTopicExtract2.Replace(" i am ", " you are ")
-                    mstrTopicExtract2 = mstrTopicExtract2.Replace(" i ", " you ")
-                    mstrTopicExtract2 = mstrTopicExtract2.Replace(" me ", " you ")
-                    mstrTopicExtract2 = mstrTopicExtract2.Replace(" my ", " your ")
-                    mstrTopicExtract2 = mstrTopicExtract2.Replace(" yourself ", " myself ")
+                    ' forms. The swapped words are written in upper case, so the second-person
+                    ' swaps below leave them alone; the phrase is lower-cased at the end.
+                    mstrTopicExtract2 = mstrTopicExtract2.Replace(" i am ", " YOU ARE ")
+                    mstrTopicExtract2 = mstrTopicExtract2.Replace(" i ", " YOU ")
+                    mstrTopicExtract2 = mstrTopicExtract2.Replace(" me ", " YOU ")
+                    mstrTopicExtract2 = mstrTopicExtract2.Replace(" my ", " YOUR ")
+                    mstrTopicExtract2 = mstrTopicExtract2.Replace(" yourself ", " MYSELF ")
                     ' Each second-person swap runs only when the original phrase held that form,
                     ' so a phrase with first-person words alone keeps the first-pass result. " you
                     ' are " is swapped before " you " so "you are" becomes "i am".
@@ -81,7 +82,7 @@ Partial Public Class frmMain
                     If strwork.Contains(" your ") Then mstrTopicExtract2 = mstrTopicExtract2.Replace(" your ", " my ")
                     If strwork.Contains(" you are ") Then mstrTopicExtract2 = mstrTopicExtract2.Replace(" you are ", " i am ")
                     If strwork.Contains(" you ") Then mstrTopicExtract2 = mstrTopicExtract2.Replace(" you ", " me ")
-                    mstrTopicExtract2 = Trim(mstrTopicExtract2)
+                    mstrTopicExtract2 = LCase(Trim(mstrTopicExtract2))
                 End If
             End If
         End If
@@ -118,20 +119,20 @@ Partial Public Class frmMain
                         Dim blnSwitched As Boolean = False
                         mstrTopicExtract2 = strwork
                         mstrTopicExtract2 = " " & mstrTopicExtract2 & " " 'Begin conjugation process
-                        mstrTopicExtract2 = mstrTopicExtract2.Replace(" i have ", " you have ")
+                        mstrTopicExtract2 = mstrTopicExtract2.Replace(" i have ", " YOU HAVE ")
                         ' " i have " and " i am " are swapped before " i " so the verb changes
                         ' along with the pronoun.
-                        mstrTopicExtract2 = mstrTopicExtract2.Replace(" i am ", " you are ")
-                        mstrTopicExtract2 = mstrTopicExtract2.Replace(" i ", " you ")
-                        mstrTopicExtract2 = mstrTopicExtract2.Replace(" me ", " you ")
-                        mstrTopicExtract2 = mstrTopicExtract2.Replace(" my ", " your ")
-                        mstrTopicExtract2 = mstrTopicExtract2.Replace(" yourself ", " myself ")
+                        mstrTopicExtract2 = mstrTopicExtract2.Replace(" i am ", " YOU ARE ")
+                        mstrTopicExtract2 = mstrTopicExtract2.Replace(" i ", " YOU ")
+                        mstrTopicExtract2 = mstrTopicExtract2.Replace(" me ", " YOU ")
+                        mstrTopicExtract2 = mstrTopicExtract2.Replace(" my ", " YOUR ")
+                        mstrTopicExtract2 = mstrTopicExtract2.Replace(" yourself ", " MYSELF ")
                         If strwork.Contains(" you have ") Then mstrTopicExtract2 = mstrTopicExtract2.Replace(" you have ", " i have ")
                         If strwork.Contains(" myself ") Then mstrTopicExtract2 = mstrTopicExtract2.Replace(" myself ", " yourself ")
                         If strwork.Contains(" your ") Then mstrTopicExtract2 = mstrTopicExtract2.Replace(" your ", " my ")
                         If strwork.Contains(" you are ") Then mstrTopicExtract2 = mstrTopicExtract2.Replace(" you are ", " i am ")
                         If strwork.Contains(" you ") Then mstrTopicExtract2 = mstrTopicExtract2.Replace(" you ", " me ")
-                        mstrTopicExtract2 = Trim(mstrTopicExtract2)
+                        mstrTopicExtract2 = LCase(Trim(mstrTopicExtract2))
                         ' A phrase that is empty after trimming counts as no phrase.
                         If mstrTopicExtract2 = "" Then
                             mstrTopicExtract2 = "X"
@@ -155,12 +156,12 @@ Partial Public Class frmMain
                         Dim blnSwitched As Boolean = False
                         mstrTopicExtract2 = strTemp
                         mstrTopicExtract2 = " " & mstrTopicExtract2 & " " 'Begin conjugation process
-                        mstrTopicExtract2 = mstrTopicExtract2.Replace(" i have ", " you have ")
-                        mstrTopicExtract2 = mstrTopicExtract2.Replace(" i am ", " you are ")
-                        mstrTopicExtract2 = mstrTopicExtract2.Replace(" i ", " you ")
-                        mstrTopicExtract2 = mstrTopicExtract2.Replace(" me ", " you ")
-                        mstrTopicExtract2 = mstrTopicExtract2.Replace(" my ", " your ")
-                        mstrTopicExtract2 = mstrTopicExtract2.Replace(" yourself ", " myself ")
+                        mstrTopicExtract2 = mstrTopicExtract2.Replace(" i have ", " YOU HAVE ")
+                        mstrTopicExtract2 = mstrTopicExtract2.Replace(" i am ", " YOU ARE ")
+                        mstrTopicExtract2 = mstrTopicExtract2.Replace(" i ", " YOU ")
+                        mstrTopicExtract2 = mstrTopicExtract2.Replace(" me ", " YOU ")
+                        mstrTopicExtract2 = mstrTopicExtract2.Replace(" my ", " YOUR ")
+                        mstrTopicExtract2 = mstrTopicExtract2.Replace(" yourself ", " MYSELF ")
                         ' These checks test substrings without spaces around them, so "your" is
                         ' also found inside "yourself".
                         If strTemp.Contains("you have") Then mstrTopicExtract2 = mstrTopicExtract2.Replace(" you have ", " i have ")
@@ -168,7 +169,7 @@ Partial Public Class frmMain
                         If strTemp.Contains("your") Then mstrTopicExtract2 = mstrTopicExtract2.Replace(" your ", " my ")
                         If strTemp.Contains(" you are ") Then mstrTopicExtract2 = mstrTopicExtract2.Replace(" you are ", " i am ")
                         If strTemp.Contains(" you ") Then mstrTopicExtract2 = mstrTopicExtract2.Replace(" you ", " me ")
-                        mstrTopicExtract2 = Trim(mstrTopicExtract2)
+                        mstrTopicExtract2 = LCase(Trim(mstrTopicExtract2))
                         If mstrTopicExtract2 = "" Then
                             mstrTopicExtract2 = "X"
                         End If
@@ -197,6 +198,7 @@ Partial Public Class frmMain
             mstrReply = mstrReply.Replace("{TopicExtractPerson}", "person")
             mstrReply = mstrReply.Replace("{TopicExtractThere}", "there")
             mstrReply = mstrReply.Replace("{TopicExtractFrontIt}", "it")
+            mstrReply = mstrReply.Replace("{TopicExtract}", "it")
 
         End If
 
@@ -256,14 +258,14 @@ Partial Public Class frmMain
         Dim _
             strReplyTemp1(50) As String
         Dim _
-            aryReplyTemp1(20) As String,
-            aryReplyTemp2(20) As String,
-            aryReplyTemp3(20) As String,
-            aryReplyTemp4(20) As Boolean,
-            aryReplyTemp5(20) As Integer,
-            aryReplyTemp6(20) As Integer,
-            aryReplyTemp7(20) As Integer,
-            aryReplyTemp8(20) As Integer,
+            aryReplyTemp1(50) As String,
+            aryReplyTemp2(50) As String,
+            aryReplyTemp3(50) As String,
+            aryReplyTemp4(50) As Boolean,
+            aryReplyTemp5(50) As Integer,
+            aryReplyTemp6(50) As Integer,
+            aryReplyTemp7(50) As Integer,
+            aryReplyTemp8(50) As Integer,
             aryReplyTemp9(50) As Integer,
             aryReplyTemp10(50) As Integer
         Dim _
@@ -291,6 +293,11 @@ Partial Public Class frmMain
             aryReply9(lngStore) = choice("CondElaborateID")
             aryReply10(lngStore) = choice("CondWordSeekID")
         Loop
+        choice.Close()
+        dbcom.Dispose()
+        dbcon.Close()
+        ' An ID with no rows leaves the reply as it was.
+        If lngStore = 0 Then Exit Sub
 
         'check which reply type option is selected and filter as appropriate
         Dim mblnCheck As Boolean = False
@@ -448,6 +455,8 @@ Partial Public Class frmMain
                 End If
                 If Not aryReplyTemp2(1).Contains("{0}") Then
                     mstrReply = aryReplyTemp2(1)
+                Else
+                    mstrReply = aryReplyTemp2(1).Replace("{0}", mstrReplyExtend)
                 End If
                 mintReplyYesID = aryReplyTemp5(1)
                 mintReplyNoID = aryReplyTemp6(1)

@@ -66,6 +66,12 @@ Partial Public Class frmMain
 
         While rdReply.Read
             intA = intA + 1
+            ' A topic with more rows than the arrays hold makes them grow.
+            If intA > UBound(astrReplyID) Then
+                ReDim Preserve astrReplyID(intA), astrReplyText(intA), astrReplyCategory(intA), ablnReplyRude(intA),
+                    aintReplyYesID(intA), aintReplyNoID(intA), aintReplyWhyID(intA), aintReplyDoubtID(intA),
+                    aintReplyElaborateID(intA), aintReplyWordSeekID(intA), astrReplyAnimation(intA)
+            End If
 
             astrReplyID(intA) = rdReply("ReplyID")
             astrReplyText(intA) = rdReply("ReplyText")
@@ -80,17 +86,22 @@ Partial Public Class frmMain
             astrReplyAnimation(intA) = rdReply("Animation")
 
         End While
+        rdReply.Close()
+        cmdReply.Dispose()
+        ConReply.Close()
+        ' A topic ID with no rows adds nothing to the reply.
+        If intA = 0 Then Exit Sub
 
-        Dim strReplyID(20) As String
-        Dim strReplyText(20) As String
-        Dim strReplyCategory(20) As String
-        Dim blnReplyRude(20) As Boolean
-        Dim intReplyYesID(20) As Integer
-        Dim intReplyNoID(20) As Integer
-        Dim intReplyWhyID(20) As Integer
-        Dim intReplyDoubtID(20) As Integer
-        Dim intReplyElaborateID(50) As Integer
-        Dim intReplyWordSeekID(50) As Integer
+        Dim strReplyID(intA) As String
+        Dim strReplyText(intA) As String
+        Dim strReplyCategory(intA) As String
+        Dim blnReplyRude(intA) As Boolean
+        Dim intReplyYesID(intA) As Integer
+        Dim intReplyNoID(intA) As Integer
+        Dim intReplyWhyID(intA) As Integer
+        Dim intReplyDoubtID(intA) As Integer
+        Dim intReplyElaborateID(intA) As Integer
+        Dim intReplyWordSeekID(intA) As Integer
 
         Dim blnFoundTopicMatch As Boolean
         Dim intCount As Integer
@@ -741,11 +752,12 @@ Partial Public Class frmMain
                 'so, strTopic = :smile: rabbit
                 intTest = mstrFilterInput.LastIndexOf(mstrTopicExtract)
                 If intTest = -1 Then
-                    'strAssignValue = X hence mstr topic extract = X
+                    'strAssignValue stays {TopicExtract} hence mstr topic extract = X
                     mstrTopicExtract = "X"
+                Else
+                    strTopic = Mid(mstrFilterInput, Len(mstrTopicExtract) + 1, Len(mstrFilterInput))
+                    strAssignValue = strTopic
                 End If
-                strTopic = Mid(mstrFilterInput, Len(mstrTopicExtract) + 1, Len(mstrFilterInput))
-                strAssignValue = strTopic
             End If
 
             ' While no topic word is known, the instruction is dropped without assigning anything.

@@ -21,6 +21,15 @@ Public Class ChatTests
         Return lstReplies.Count
     End Function
 
+    ''' <summary>
+    ''' Five lines that nothing matches, enough to raise a topic.
+    ''' </summary>
+    Private Sub SayFiveMisses()
+        For intMiss As Integer = 1 To 5
+            Say(mfrm, "xyzzy")
+        Next
+    End Sub
+
     <Theory>
     <InlineData("who is your best friend", "LearnBase[1001]", "My best friend is you, Ann!")>
     <InlineData("hello", "ExactWord[100]", "Ann")>
@@ -102,8 +111,45 @@ Public Class ChatTests
             Assert.Contains(objCase.Item2, Say(mfrm, "joke"))
             objCase.Item1.Checked = False
         Next
+        mfrm.radStandard.Checked = True
+        Assert.Contains("It is nice that you feel glad.", Say(mfrm, "i feel glad"))
+        mfrm.radStandard.Checked = False
         mfrm.radAll.Checked = True
         Assert.Equal(4, DistinctReplies("joke", 40))
+    End Sub
+
+    <Fact>
+    Public Sub TheUsersWordsAreEchoedWithEachPersonSwappedOnce()
+        Assert.Contains("Why do you think me like you?", Say(mfrm, "i think you like me"))
+        Assert.Contains("Why do you think it?", Say(mfrm, "i think"))
+    End Sub
+
+    <Fact>
+    Public Sub AFollowUpWhoseReplyIdHasNoRowsAddsNoReply()
+        RunSql("Learn", "UPDATE tblReply SET CondYesID = 4242")
+        Say(mfrm, "who is your best friend")
+        Assert.Equal("Ann:yes" & vbCrLf & "Robby:  " & vbCrLf & vbCrLf, Say(mfrm, "yes"))
+        Assert.Contains("YesFound[4242]", LastTag())
+    End Sub
+
+    <Fact>
+    Public Sub ATopicIsRaisedFromManyRowsOfTheModeAndFromNone()
+        mfrm.radStandard.Checked = True
+        RunSql("Reply", String.Concat(Enumerable.Range(1, 21).Select(Function(i) "INSERT INTO tblReplyTopic (ReplyID, ReplyText) VALUES (0, 'Topic " & i & ".');")))
+        SayFiveMisses()
+        Assert.Matches("Topic \d+\.|Let us talk|Have you seen", mfrm.txtChat.Text.Split({vbCrLf}, StringSplitOptions.RemoveEmptyEntries).Last())
+        RunSql("Reply", "DELETE FROM tblReplyTopic")
+        SayFiveMisses()
+        Assert.Contains("RaiseTopic[0]", LastTag())
+    End Sub
+
+    <Fact>
+    Public Sub TheDatabasesAreClosedAfterEachReply()
+        Say(mfrm, "hello")
+        Assert.Empty(OpenDataFiles())
+        SayFiveMisses()
+        Assert.Contains("RaiseTopic[0]", LastTag())
+        Assert.Empty(OpenDataFiles())
     End Sub
 
     <Fact>
@@ -130,9 +176,7 @@ Public Class ChatTests
     <Fact>
     Public Sub TheFifthMissRaisesTheUsersTopic()
         Say(mfrm, "football is fun")
-        For intMiss As Integer = 1 To 5
-            Say(mfrm, "xyzzy")
-        Next
+        SayFiveMisses()
         Assert.Contains("Football is the most popular sport in the world.", mfrm.txtChat.Text)
         Assert.Contains("RaiseTopic[NotInTopicList]", LastTag())
     End Sub

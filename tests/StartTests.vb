@@ -19,4 +19,24 @@ Public Class StartTests
         frm.Dispose()
     End Sub
 
+    <Fact>
+    Public Sub StartEndsQuietlyWhenADataFileIsMissing()
+        For Each strMissing As String In {"Settings.txt", "KeywordReply.txt"}
+            Dim strDir As String = UseNewData()
+            File.Delete(strDir & strMissing)
+            For Each strFile As String In Directory.GetFiles(AppDomain.CurrentDomain.BaseDirectory, "*.dll").Append(AppDomain.CurrentDomain.BaseDirectory & "Eliza.exe")
+                File.Copy(strFile, strDir & Path.GetFileName(strFile))
+            Next
+            Dim objStart As New Diagnostics.ProcessStartInfo("mono", "Eliza.exe") With {.WorkingDirectory = strDir, .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True}
+            Using objProcess As Diagnostics.Process = Diagnostics.Process.Start(objStart)
+                Try
+                    Assert.True(objProcess.WaitForExit(30000))
+                    Assert.DoesNotContain("Exception", objProcess.StandardOutput.ReadToEnd() & objProcess.StandardError.ReadToEnd())
+                Finally
+                    If Not objProcess.HasExited Then objProcess.Kill()
+                End Try
+            End Using
+        Next
+    End Sub
+
 End Class

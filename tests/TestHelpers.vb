@@ -19,19 +19,39 @@ Public Module TestHelpers
         If Not objSetup.ApplicationBase.EndsWith("/") Then objSetup.ApplicationBase &= "/"
         Dim strDir As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName()) & Path.DirectorySeparatorChar
         Directory.CreateDirectory(strDir)
+        pstrDir = strDir
         For Each strName As String In {"Resource", "Reply", "Learn"}
-            Using objConnection As New SqliteConnection("Data Source=" & strDir & strName & ".MDB")
-                objConnection.Open()
-                Using objCommand As New SqliteCommand(File.ReadAllText(AppDomain.CurrentDomain.BaseDirectory & strName & ".sql"), objConnection)
-                    objCommand.ExecuteNonQuery()
-                End Using
-            End Using
+            RunSql(strName, File.ReadAllText(AppDomain.CurrentDomain.BaseDirectory & strName & ".sql"))
         Next
         For Each strFile As String In Directory.GetFiles(AppDomain.CurrentDomain.BaseDirectory, "*.txt")
             File.Copy(strFile, strDir & Path.GetFileName(strFile))
         Next
-        pstrDir = strDir
         Return strDir
+    End Function
+
+    ''' <summary>
+    ''' Runs SQL on one of the test's databases (Resource, Reply or Learn).
+    ''' </summary>
+    Public Sub RunSql(ByVal vstrDatabase As String, ByVal vstrSql As String)
+        Using objConnection As New SqliteConnection("Data Source=" & pstrDir & vstrDatabase & ".MDB")
+            objConnection.Open()
+            Using objCommand As New SqliteCommand(vstrSql, objConnection)
+                objCommand.ExecuteNonQuery()
+            End Using
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' The files of the test's data folder that this process holds open.
+    ''' </summary>
+    Public Function OpenDataFiles() As List(Of String)
+        Dim lstOpen As New List(Of String)
+        For Each objEntry As Mono.Unix.UnixFileSystemInfo In New Mono.Unix.UnixDirectoryInfo("/proc/self/fd").GetFileSystemEntries()
+            Dim objLink As New Mono.Unix.UnixSymbolicLinkInfo(objEntry.FullName)
+            ' The folder's own handle is gone once it has been read.
+            If objLink.Exists AndAlso objLink.ContentsPath.StartsWith(pstrDir) Then lstOpen.Add(objLink.ContentsPath)
+        Next
+        Return lstOpen
     End Function
 
     Public Sub CallPrivate(ByVal vobjTarget As Object, ByVal vstrName As String, ByVal ParamArray vaobjArgs() As Object)
