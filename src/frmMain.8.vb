@@ -294,7 +294,6 @@ Partial Public Class frmMain
             aryReply10(lngStore) = choice("CondWordSeekID")
         Loop
         choice.Close()
-        dbcom.Dispose()
         dbcon.Close()
         ' An ID with no rows leaves the reply as it was.
         If lngStore = 0 Then Exit Sub

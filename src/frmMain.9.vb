@@ -87,7 +87,6 @@ Partial Public Class frmMain
 
         End While
         rdReply.Close()
-        cmdReply.Dispose()
         ConReply.Close()
         ' A topic ID with no rows adds nothing to the reply.
         If intA = 0 Then Exit Sub

@@ -11,6 +11,9 @@ Namespace Global.System.Data.OleDb
         Implements IDisposable
 
         Friend ReadOnly Inner As SqliteConnection
+        ' Jet releases the file on Close whatever commands remain; SQLite keeps it open until their
+        ' statements are gone, so Close disposes the commands made on this connection.
+        Friend ReadOnly Commands As New Collections.Generic.List(Of SqliteCommand)
 
         ''' <summary>
         ''' The file is the Jet connection string's Data Source, found ignoring case as on Windows.
@@ -37,6 +40,9 @@ Namespace Global.System.Data.OleDb
         End Sub
 
         Public Sub Close()
+            For Each objCommand As SqliteCommand In Commands
+                objCommand.Dispose()
+            Next
             Inner.Close()
         End Sub
 
@@ -53,6 +59,7 @@ Namespace Global.System.Data.OleDb
 
         Public Sub New(ByVal vstrCommandText As String, ByVal vobjConnection As OleDbConnection)
             Inner = New SqliteCommand(vstrCommandText, vobjConnection.Inner)
+            vobjConnection.Commands.Add(Inner)
         End Sub
 
         Public ReadOnly Property Parameters() As OleDbParameterCollection
