@@ -21,7 +21,7 @@ Public Class frmReplyCreate
   Dim mintTempCondElaborateID As Integer
   ''' <summary>
   ''' Slot 0 is never filled. Slot n holds the Attribute of the nth row read from tblZBotInfo, so
-  ''' list index i maps to slot i + 1. Slots 1 to 50 are available.
+  ''' list index i maps to slot i + 1. GETDATA(3) sizes it to the rows read.
   ''' </summary>
   Dim mastrAttributes(50) As String
 
@@ -77,6 +77,7 @@ Public Class frmReplyCreate
     dstAdapt.SelectCommand = objCmd
     dbCon.Open()
     dstAdapt.Fill(dstData, "tblData")
+    dbCon.Close()
     dtaTable = dstData.Tables(0)  'Just get the first table data "tblData"
 
     Select Case vintType
@@ -122,6 +123,7 @@ Public Class frmReplyCreate
       Case 3 'Select all attributes
         Dim intCounter As Integer = 0
         lstAttributes.Items.Clear()
+        ReDim mastrAttributes(dtaTable.Rows.Count)
 
         For Each drsRow In dtaTable.Rows
           intCounter += 1
@@ -249,6 +251,7 @@ Public Class frmReplyCreate
         dstAdapt.Update(dtaTable)               'update at dataadapter level
       Else
         Call clsGlassBox.ShowMessage("Some unexpected error occurred, could not update the edited content", "Could not update", MessageBoxIcon.Stop, MessageBoxButtons.OK, MessageBoxDefaultButton.Button1)
+        dbCon.Close()
         Exit Sub
       End If
 
@@ -362,6 +365,8 @@ Public Class frmReplyCreate
     txtCondYes.Text = CStr(mintTempCondYesID)
     txtCondNo.Text = CStr(mintTempCondNoID)
     txtCondWhy.Text = CStr(mintTempCondWhyID)
+    txtCondDoubt.Text = CStr(mintTempCondDoubtID)
+    txtCondElaborate.Text = CStr(mintTempCondElaborateID)
 
     btnAddNewID.Enabled = True
 
@@ -373,6 +378,7 @@ Public Class frmReplyCreate
       btnEdit.Enabled = True
     End If
     btnCancel.Enabled = False
+    btnSave.Enabled = False
 
     txtCondRude.ReadOnly = True
     txtCondYes.ReadOnly = True
@@ -480,8 +486,8 @@ Public Class frmReplyCreate
     txtCondNo.ReadOnly = False
     txtCondWhy.ReadOnly = False
     txtCondDoubt.ReadOnly = False
-    txtCondDoubt.Text = "0"
-    txtCondElaborate.Text = "0"
+    txtCondDoubt.Text = CStr(mintTempCondDoubtID)
+    txtCondElaborate.Text = CStr(mintTempCondElaborateID)
     lstAttributes.Enabled = True
     txtReply.ReadOnly = False
   End Sub

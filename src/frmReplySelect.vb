@@ -47,6 +47,7 @@ Public Class frmReplySelect
         da.SelectCommand = cmdQuery
         cnnDB.Open()
         da.Fill(DS, "tblData")
+        cnnDB.Close()
         dt = DS.Tables(0)
         Select Case vintType
             Case 1 'show all records

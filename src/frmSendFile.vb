@@ -11,9 +11,9 @@ Public Class frmSendFile
     Dim objFile As StreamReader
     Dim strEmail As String
 
-    objFile = New StreamReader(pstrDir & "Email.txt")
     strEmail = ""
     Try
+      objFile = New StreamReader(pstrDir & "Email.txt")
       strEmail = objFile.ReadLine()
       strEmail = Trim(strEmail)
       objFile.Close()

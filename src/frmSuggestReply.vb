@@ -16,10 +16,11 @@ Public Class frmSuggestReply
     End Sub
 
     Private Sub frmSuggestReply_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim pobjStreamReader As New StreamReader(pstrDir & "Email.txt")
+        Dim pobjStreamReader As StreamReader
         Dim pstrEmail As String = ""
 
         Try
+            pobjStreamReader = New StreamReader(pstrDir & "Email.txt")
             pstrEmail = pobjStreamReader.ReadLine
             ' ReadLine gives Nothing on an empty file, and the VB Trim turns that into "", which
             ' also leaves the box empty.

@@ -395,6 +395,7 @@ Public Class frmTeach
         ladapDB.SelectCommand = lobjCmdDB
         lobjConnDB.Open()
         ladapDB.Fill(lobjData, "tblData")
+        lobjConnDB.Close()
         lobjCol = lobjData.Tables(0)
         txtReply.Text = "Possible replies:" & vbNewLine
         For Each lrowData In lobjCol.Rows

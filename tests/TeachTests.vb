@@ -93,7 +93,9 @@ Public Class TeachTests
 
     <Fact>
     Public Sub EditorAddsANewReplyIdFromTheCounterFileWithAnAttribute()
+        RunSql("Resource", String.Concat(Enumerable.Range(1, 50).Select(Function(i) "INSERT INTO tblZBotInfo VALUES ('{fact" & i & "}', 'Fact " & i & "');")))
         Dim frm As frmReplyCreate = ShowEditor()
+        Assert.Equal(58, frm.lstAttributes.Items.Count)
         frm.btnAddNewID.PerformClick()
         frm.txtReply.Text = "Nice to see you again,"
         frm.lstAttributes.SelectedIndex = frm.lstAttributes.Items.IndexOf("User name")
@@ -132,7 +134,20 @@ Public Class TeachTests
         Assert.Equal("Condition Yes ID must be in numeric number (One of the replyID)" & vbCrLf, SaveReply(frm))
         frm.btnCancel.PerformClick()
         Assert.Equal({"My best friend is you, {name}!", "0"}, {frm.txtReply.Text, frm.txtCondYes.Text})
+        frm.btnSave.PerformClick()
         Assert.Equal("My best friend is you, {name}!", LearnRows("tblReply")(0)("ReplyText"))
+    End Sub
+
+    <Fact>
+    Public Sub EditorKeepsTheStoredDoubtAndElaborateIdsOfAnEditedReply()
+        RunSql("Learn", "UPDATE tblReply SET CondDoubtID = 5, CondElaborateID = 6")
+        Dim frm As frmReplyCreate = ShowEditor()
+        frm.lvReply.Items(0).Selected = True
+        frm.btnEdit.PerformClick()
+        frm.txtReply.Text = "Changed"
+        Assert.Equal("Current ReplyID 1001 has been updated successfully.", SaveReply(frm))
+        Dim objRow As DataRow = LearnRows("tblReply")(0)
+        Assert.Equal({"Changed", "5", "6"}, {objRow("ReplyText"), objRow("CondDoubtID"), objRow("CondElaborateID")}.Select(Function(o) CStr(o)))
     End Sub
 
     <Fact>
@@ -161,6 +176,7 @@ Public Class TeachTests
         frm.LvReply.Items(1).Selected = True
         Assert.Equal("Possible replies under selected ID:" & vbCrLf & "[Category]: Standard" & vbCrLf & "My best friend is you, {name}!" & vbCrLf & vbCrLf, frm.txtReplyDetail.Text)
         Assert.Equal("Records found:1", frm.lblTotalRecord.Text)
+        Assert.Empty(OpenDataFiles())
         frm.btnSelect.PerformClick()
         Assert.Equal(1001, pintReplyID)
     End Sub
