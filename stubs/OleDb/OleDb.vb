@@ -11,9 +11,9 @@ Namespace Global.System.Data.OleDb
         Implements IDisposable
 
         Friend ReadOnly Inner As SqliteConnection
-        ' Jet releases the file on Close whatever commands remain; SQLite keeps it open until their
-        ' statements are gone, so Close disposes the commands made on this connection.
-        Friend ReadOnly Commands As New Collections.Generic.List(Of SqliteCommand)
+        ' Jet releases the file on Close whatever commands and readers remain; SQLite keeps it open
+        ' while their statements live, so Close disposes those made on this connection, newest first.
+        Friend ReadOnly Statements As New Collections.Generic.List(Of IDisposable)
 
         ''' <summary>
         ''' The file is the Jet connection string's Data Source, found ignoring case as on Windows.
@@ -40,8 +40,8 @@ Namespace Global.System.Data.OleDb
         End Sub
 
         Public Sub Close()
-            For Each objCommand As SqliteCommand In Commands
-                objCommand.Dispose()
+            For intStatement As Integer = Statements.Count - 1 To 0 Step -1
+                Statements(intStatement).Dispose()
             Next
             Inner.Close()
         End Sub
@@ -56,10 +56,12 @@ Namespace Global.System.Data.OleDb
         Implements IDisposable
 
         Friend ReadOnly Inner As SqliteCommand
+        Private ReadOnly mobjConnection As OleDbConnection
 
         Public Sub New(ByVal vstrCommandText As String, ByVal vobjConnection As OleDbConnection)
             Inner = New SqliteCommand(vstrCommandText, vobjConnection.Inner)
-            vobjConnection.Commands.Add(Inner)
+            mobjConnection = vobjConnection
+            mobjConnection.Statements.Add(Inner)
         End Sub
 
         Public ReadOnly Property Parameters() As OleDbParameterCollection
@@ -78,7 +80,9 @@ Namespace Global.System.Data.OleDb
         End Property
 
         Public Function ExecuteReader() As OleDbDataReader
-            Return New OleDbDataReader(Inner.ExecuteReader())
+            Dim objReader As SqliteDataReader = Inner.ExecuteReader()
+            mobjConnection.Statements.Add(objReader)
+            Return New OleDbDataReader(objReader)
         End Function
 
         Public Sub Dispose() Implements IDisposable.Dispose
