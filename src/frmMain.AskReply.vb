@@ -8,7 +8,7 @@ Partial Public Class frmMain
     ''' going on. The category found is appended to mstrDisplayAllType with the reply ID.
     ''' </summary>
     Sub PROCESS_ASK_REPLY()
-        Dim intU As Integer
+        Dim intWord As Integer
         ' Reset first, because every later stage decides whether to run from this flag.
         mblnReply = False
         ' Splits on single spaces only, so a doubled space yields an empty word and shifts the
@@ -17,10 +17,10 @@ Partial Public Class frmMain
         mastrWord = mstrFilterInput.Split(" ")
         ' Word count, e.g. "why are you sad" gives 4. Each phrase table below needs at least one
         ' word after the phrase, hence the guards of phrase length plus one.
-        Dim iu As Integer = mastrWord.GetUpperBound(0) + 1
+        Dim intWordCount As Integer = mastrWord.GetUpperBound(0) + 1
         Dim strBuilder As String = ""
         ' Category label for the display log. It stays empty when nothing matches.
-        Dim strThird As String = ""
+        Dim strCategory As String = ""
         ' Marks that a tell-me style phrase has already run the ASKTELLME check, so the final
         ' fallback does not repeat it.
         Dim blnSearchTopic As Boolean = False
@@ -44,7 +44,7 @@ Partial Public Class frmMain
         '"can you discuss about"
         '"can you talk on"
         '"can you discuss on"      
-        If iu >= 4 Then
+        If intWordCount >= 4 Then
             ' Four-word openers are tested before the three-word "tell me about" or "can you talk"
             ' cases. If this stage fails, the same input still goes through the shorter tables.
             Select Case mastrWord(0) & " " & mastrWord(1) & " " & mastrWord(2) & " " & mastrWord(3)
@@ -70,7 +70,7 @@ Partial Public Class frmMain
                     blnSearchTopic = True
                     CHECKWORD("CONTAINWORDS_ASKTELLME", mstrFilterInput)
                     If mblnReply = True Then
-                        strThird = "ASKTELLMEABOUT"
+                        strCategory = "ASKTELLMEABOUT"
                     End If
             End Select
         End If
@@ -83,7 +83,7 @@ Partial Public Class frmMain
             Else
                 GoTo PROCESS_ASK_END
             End If
-            If iu >= 3 Then
+            If intWordCount >= 3 Then
                 ' Three-word openers. The order of CHECKWORD calls within each case is a priority
                 ' order, and the first list that sets mblnReply decides the category.
                 Select Case mastrWord(0) & " " & mastrWord(1) & " " & mastrWord(2)
@@ -143,31 +143,31 @@ Partial Public Class frmMain
                          "why does myself"
                         ' A bare three-word phrase with nothing after it is not sent to CHECKWORD
                         ' and falls through to the shorter tables.
-                        If iu >= 4 Then
+                        If intWordCount >= 4 Then
                             CHECKWORD("CONTAINWORDS_ASKWHYSELF", mstrFilterInput)
                             If mblnReply = True Then
-                                strThird = "ASKWHYSELF"
+                                strCategory = "ASKWHYSELF"
                             End If
                         End If
                     ' Tries ASKTELLME, then ASKAREWHYYOU, then ASKYOUOBJ. Each later list is
                     ' checked only if the earlier ones missed.
                     Case "are you interested",
                          "is you interested"
-                        If iu >= 4 Then
+                        If intWordCount >= 4 Then
                             CHECKWORD("CONTAINWORDS_ASKTELLME", mstrFilterInput)
                             If mblnReply = True Then
-                                strThird = "ASKTELLMEABOUT"
+                                strCategory = "ASKTELLMEABOUT"
                             End If
                             If mblnReply = False Then
                                 CHECKWORD("CONTAINWORDS_ASKAREWHYYOU", mstrFilterInput)
                                 If mblnReply = True Then
-                                    strThird = "ASKAREWHYYOU"
+                                    strCategory = "ASKAREWHYYOU"
                                 End If
                             End If
                             If mblnReply = False Then
                                 CHECKWORD("CONTAINWORDS_ASKYOUOBJ", mstrFilterInput)
                                 If mblnReply = True Then
-                                    strThird = "ASKYOUOBJ"
+                                    strCategory = "ASKYOUOBJ"
                                 End If
                             End If
                         End If
@@ -177,15 +177,15 @@ Partial Public Class frmMain
                     Case "why am you",
                          "why is you",
                          "why are you"
-                        If iu >= 4 Then
+                        If intWordCount >= 4 Then
                             CHECKWORD("CONTAINWORDS_ASKAREWHYYOU", mstrFilterInput)
                             If mblnReply = True Then
-                                strThird = "ASKAREWHYYOU"
+                                strCategory = "ASKAREWHYYOU"
                             End If
                             If mblnReply = False Then
                                 CHECKWORD("CONTAINWORDS_ASKYOUOBJ", mstrFilterInput)
                                 If mblnReply = True Then
-                                    strThird = "ASKYOUOBJ"
+                                    strCategory = "ASKYOUOBJ"
                                 End If
                             End If
                         End If
@@ -230,20 +230,20 @@ Partial Public Class frmMain
                          "why am others",
                          "why is others",
                          "why are others"
-                        If iu >= 4 Then
+                        If intWordCount >= 4 Then
                             CHECKWORD("CONTAINWORDS_ASKWHY", mstrFilterInput)
                             If mblnReply = True Then
-                                strThird = "ASKWHY"
+                                strCategory = "ASKWHY"
                             End If
                         End If
                     '"why do you"
                     '"why does you"
                     Case "why do you",
                          "why does you"
-                        If iu >= 4 Then
+                        If intWordCount >= 4 Then
                             CHECKWORD("CONTAINWORDS_ASKAREWHYYOU", mstrFilterInput)
                             If mblnReply = True Then
-                                strThird = "ASKAREWHYYOU"
+                                strCategory = "ASKAREWHYYOU"
                             End If
                         End If
                     '"why do he"
@@ -280,10 +280,10 @@ Partial Public Class frmMain
                          "why does others",
                          "why do them",
                          "why does them"
-                        If iu >= 4 Then
+                        If intWordCount >= 4 Then
                             CHECKWORD("CONTAINWORDS_ASKWHY", mstrFilterInput)
                             If mblnReply = True Then
-                                strThird = "ASKWHY"
+                                strCategory = "ASKWHY"
                             End If
                         End If
                     '"why cant i"
@@ -312,10 +312,10 @@ Partial Public Class frmMain
                          "why doesnt me",
                          "why doesnt myself",
                          "why doesnt mine"
-                        If iu >= 4 Then
+                        If intWordCount >= 4 Then
                             CHECKWORD("CONTAINWORDS_ASKCANSELF", mstrFilterInput)
                             If mblnReply = True Then
-                                strThird = "ASKCANSELF"
+                                strCategory = "ASKCANSELF"
                             End If
                         End If
                     '"why cant you"
@@ -326,10 +326,10 @@ Partial Public Class frmMain
                          "why dont your",
                          "why doesnt you",
                          "why doesnt your"
-                        If iu >= 4 Then
+                        If intWordCount >= 4 Then
                             CHECKWORD("CONTAINWORDS_ASKCANYOU", mstrFilterInput)
                             If mblnReply = True Then
-                                strThird = "ASKCANYOU"
+                                strCategory = "ASKCANYOU"
                             End If
                         End If
                     '"why cant he"
@@ -385,10 +385,10 @@ Partial Public Class frmMain
                          "why doesnt they",
                          "why doesnt others",
                          "why doesnt them"
-                        If iu >= 4 Then
+                        If intWordCount >= 4 Then
                             CHECKWORD("CONTAINWORDS_ASKWHY", mstrFilterInput)
                             If mblnReply = True Then
-                                strThird = "ASKWHY"
+                                strCategory = "ASKWHY"
                             End If
                         End If
                     '"do you want"
@@ -478,10 +478,10 @@ Partial Public Class frmMain
                          "should you like",
                          "should you need",
                          "should you require"
-                        If iu >= 4 Then
+                        If intWordCount >= 4 Then
                             CHECKWORD("CONTAINWORDS_ASKDOYOULIKEWANT", mstrFilterInput)
                             If mblnReply = True Then
-                                strThird = "ASKDOYOULIKEWANT"
+                                strCategory = "ASKDOYOULIKEWANT"
                             End If
                         End If
                     '"do you have"
@@ -494,10 +494,10 @@ Partial Public Class frmMain
                          "does you have",
                          "will you have",
                          "have you got"
-                        If iu >= 4 Then
+                        If intWordCount >= 4 Then
                             CHECKWORD("CONTAINWORDS_ASKDOYOUHAVE", mstrFilterInput)
                             If mblnReply = True Then
-                                strThird = "ASKDOYOUHAVE"
+                                strCategory = "ASKDOYOUHAVE"
                             End If
                         End If
 
@@ -511,21 +511,21 @@ Partial Public Class frmMain
                          "might you know"
                         ' "do you know" tries ASKCANYOU before ASKWHAT and ASKWHO, while "do you
                         ' understand" below tries ASKWHAT first.
-                        If iu >= 4 Then
+                        If intWordCount >= 4 Then
                             CHECKWORD("CONTAINWORDS_ASKCANYOU", mstrFilterInput)
                             If mblnReply = True Then
-                                strThird = "ASKCANYOU"
+                                strCategory = "ASKCANYOU"
                             End If
                             If mblnReply = False Then
                                 CHECKWORD("CONTAINWORDS_ASKWHAT", mstrFilterInput)
                                 If mblnReply = True Then
-                                    strThird = "ASKWHAT"
+                                    strCategory = "ASKWHAT"
                                 End If
                             End If
                             If mblnReply = False Then
                                 CHECKWORD("CONTAINWORDS_ASKWHO", mstrFilterInput)
                                 If mblnReply = True Then
-                                    strThird = "ASKWHO"
+                                    strCategory = "ASKWHO"
                                 End If
                             End If
                         End If
@@ -537,15 +537,15 @@ Partial Public Class frmMain
                          "will you understand",
                          "may you understand",
                          "might you understand"
-                        If iu >= 4 Then
+                        If intWordCount >= 4 Then
                             CHECKWORD("CONTAINWORDS_ASKWHAT", mstrFilterInput)
                             If mblnReply = True Then
-                                strThird = "ASKWHAT"
+                                strCategory = "ASKWHAT"
                             End If
                             If mblnReply = False Then
                                 CHECKWORD("CONTAINWORDS_ASKCANYOU", mstrFilterInput)
                                 If mblnReply = True Then
-                                    strThird = "ASKCANYOU"
+                                    strCategory = "ASKCANYOU"
                                 End If
                             End If
                         End If
@@ -569,22 +569,22 @@ Partial Public Class frmMain
                          "shall we discuss"
                         ' Same tell-me handling as the four-word table, with ASKWHAT and ASKWHO as
                         ' further fallbacks.
-                        If iu >= 4 Then
+                        If intWordCount >= 4 Then
                             blnSearchTopic = True
                             CHECKWORD("CONTAINWORDS_ASKTELLME", mstrFilterInput)
                             If mblnReply = True Then
-                                strThird = "ASKTELLMEABOUT"
+                                strCategory = "ASKTELLMEABOUT"
                             End If
                             If mblnReply = False Then
                                 CHECKWORD("CONTAINWORDS_ASKWHAT", mstrFilterInput)
                                 If mblnReply = True Then
-                                    strThird = "ASKWHAT"
+                                    strCategory = "ASKWHAT"
                                 End If
                             End If
                             If mblnReply = False Then
                                 CHECKWORD("CONTAINWORDS_ASKWHO", mstrFilterInput)
                                 If mblnReply = True Then
-                                    strThird = "ASKWHO"
+                                    strCategory = "ASKWHO"
                                 End If
                             End If
                         End If
@@ -599,7 +599,7 @@ Partial Public Class frmMain
 
                 ' The If() keeps a one-word input from indexing past the array. Such input becomes
                 ' "word " with a trailing space and matches no case here.
-                Select Case mastrWord(0) & " " & If(iu >= 2, mastrWord(1), "")
+                Select Case mastrWord(0) & " " & If(intWordCount >= 2, mastrWord(1), "")
                     '"am i"
                     '"are i"
                     '"is i"
@@ -614,10 +614,10 @@ Partial Public Class frmMain
                          "does i",
                          "do me",
                          "does me"
-                        If iu >= 3 Then
+                        If intWordCount >= 3 Then
                             CHECKWORD("CONTAINWORDS_ASKSELF", mstrFilterInput)
                             If mblnReply = True Then
-                                strThird = "ASKSELF"
+                                strCategory = "ASKSELF"
                             End If
                         End If
                     '"am you"
@@ -637,16 +637,16 @@ Partial Public Class frmMain
                         ' Unlike the other cases, ASKYOUOBJ is checked even when ASKAREWHYYOU
                         ' already matched. The label changes to the Supercede form only when
                         ' mblnOverwrite is set, so if only ASKYOUOBJ matches and mblnOverwrite is
-                        ' False, strThird stays empty.
-                        If iu >= 3 Then
+                        ' False, strCategory stays empty.
+                        If intWordCount >= 3 Then
                             CHECKWORD("CONTAINWORDS_ASKAREWHYYOU", mstrFilterInput)
                             If mblnReply = True Then
-                                strThird = "ASKAREWHYYOU"
+                                strCategory = "ASKAREWHYYOU"
                             End If
                             CHECKWORD("CONTAINWORDS_ASKYOUOBJ", mstrFilterInput)
                             If mblnReply = True Then
                                 If mblnOverwrite = True Then
-                                    strThird = "ASKYOUOBJ-Supercede(" & strThird & ")"
+                                    strCategory = "ASKYOUOBJ-Supercede(" & strCategory & ")"
                                 End If
                             End If
                         End If
@@ -752,10 +752,10 @@ Partial Public Class frmMain
                          "shall myself",
                          "may i",
                          "will i"
-                        If iu >= 3 Then
+                        If intWordCount >= 3 Then
                             CHECKWORD("CONTAINWORDS_ASKCANSELF", mstrFilterInput)
                             If mblnReply = True Then
-                                strThird = "ASKCANSELF"
+                                strCategory = "ASKCANSELF"
                             End If
                         End If
                         ' When "can i"-style input finds no category, a reply is built by echoing
@@ -767,9 +767,9 @@ Partial Public Class frmMain
                             mintReplyNotFound = mintReplyNotFound + 1
                             ' Needs at least one word after the two-word opener. With exactly "can
                             ' i" the miss is counted but no echo reply is built.
-                            If iu > 2 Then
-                                For intU = 2 To mastrWord.GetUpperBound(0)
-                                    strBuilder = strBuilder & mastrWord(intU) & " "
+                            If intWordCount > 2 Then
+                                For intWord = 2 To mastrWord.GetUpperBound(0)
+                                    strBuilder = strBuilder & mastrWord(intWord) & " "
                                 Next
                                 ' The order of replacements matters: "you are" and "your" must be
                                 ' swapped before the bare "you", or they would come out as "me
@@ -793,10 +793,10 @@ Partial Public Class frmMain
                          "can your",
                          "do you",
                          "does you"
-                        If iu >= 3 Then
+                        If intWordCount >= 3 Then
                             CHECKWORD("CONTAINWORDS_ASKCANYOU", mstrFilterInput)
                             If mblnReply = True Then
-                                strThird = "ASKCANYOU"
+                                strCategory = "ASKCANYOU"
                             End If
                         End If
                     '"can we"
@@ -811,30 +811,30 @@ Partial Public Class frmMain
                          "shall us",
                          "let us",
                          "let we"
-                        If iu >= 3 Then
+                        If intWordCount >= 3 Then
                             CHECKWORD("CONTAINWORDS_ASKCANYOU", mstrFilterInput)
                             If mblnReply = True Then
-                                strThird = "ASKCANYOU"
+                                strCategory = "ASKCANYOU"
                             End If
                         End If
                     Case "have you"
-                        If iu >= 3 Then
+                        If intWordCount >= 3 Then
                             CHECKWORD("CONTAINWORDS_ASKDOYOUHAVE", mstrFilterInput)
                             If mblnReply = True Then
-                                strThird = "ASKDOYOUHAVE"
+                                strCategory = "ASKDOYOUHAVE"
                             End If
                         End If
                     Case "why you",
                          "why your"
-                        If iu >= 3 Then
+                        If intWordCount >= 3 Then
                             CHECKWORD("CONTAINWORDS_ASKAREWHYYOU", mstrFilterInput)
                             If mblnReply = True Then
-                                strThird = "ASKAREWHYYOU"
+                                strCategory = "ASKAREWHYYOU"
                             End If
                             If mblnReply = False Then
                                 CHECKWORD("CONTAINWORDS_ASKCANYOU", mstrFilterInput)
                                 If mblnReply = True Then
-                                    strThird = "ASKCANYOU"
+                                    strCategory = "ASKCANYOU"
                                 End If
                             End If
                         End If
@@ -843,18 +843,18 @@ Partial Public Class frmMain
                          "why my",
                          "why mine",
                          "why myself"
-                        If iu >= 3 Then
+                        If intWordCount >= 3 Then
                             CHECKWORD("CONTAINWORDS_ASKWHYSELF", mstrFilterInput)
                             If mblnReply = True Then
-                                strThird = "ASKWHYSELF"
+                                strCategory = "ASKWHYSELF"
                             End If
                         End If
                     Case "tell me"
-                        If iu >= 3 Then
+                        If intWordCount >= 3 Then
                             blnSearchTopic = True
                             CHECKWORD("CONTAINWORDS_ASKTELLME", mstrFilterInput)
                             If mblnReply = True Then
-                                strThird = "ASKTELLMEABOUT"
+                                strCategory = "ASKTELLMEABOUT"
                             End If
                         End If
                 End Select
@@ -868,25 +868,25 @@ Partial Public Class frmMain
                 ' mastrWord(0) always exists, so no length guard is needed for the Select itself.
                 Select Case mastrWord(0)
                     ' "what" and "explain" try ASKWHAT first, then ASKWHO. The ASKWHO fallback
-                    ' sits outside the iu >= 2 guard, so a lone "what" still reaches it.
+                    ' sits outside the intWordCount >= 2 guard, so a lone "what" still reaches it.
                     Case "what", "explain"
-                        If iu >= 2 Then
+                        If intWordCount >= 2 Then
                             CHECKWORD("CONTAINWORDS_ASKWHAT", mstrFilterInput)
                             If mblnReply = True Then
-                                strThird = "ASKWHAT"
+                                strCategory = "ASKWHAT"
                             End If
                         End If
                         If mblnReply = False Then
                             CHECKWORD("CONTAINWORDS_ASKWHO", mstrFilterInput)
                             If mblnReply = True Then
-                                strThird = "ASKWHO"
+                                strCategory = "ASKWHO"
                             End If
                         End If
                     Case "who"
-                        If iu >= 2 Then
+                        If intWordCount >= 2 Then
                             CHECKWORD("CONTAINWORDS_ASKWHO", mstrFilterInput)
                             If mblnReply = True Then
-                                strThird = "ASKWHO"
+                                strCategory = "ASKWHO"
                             End If
                             If mblnReply = False Then
                                 CHECKWORD("CONTAINWORDS_ASKWHAT", mstrFilterInput)
@@ -894,36 +894,36 @@ Partial Public Class frmMain
                                     ' A "who" question that matches the ASKWHAT list is labelled
                                     ' ASKWHATOBJ, not ASKWHAT. The label is only used in the
                                     ' display log.
-                                    strThird = "ASKWHATOBJ"
+                                    strCategory = "ASKWHATOBJ"
                                 End If
                             End If
                         End If
                     Case "when"
-                        If iu >= 2 Then
+                        If intWordCount >= 2 Then
                             CHECKWORD("CONTAINWORDS_ASKWHEN", mstrFilterInput)
                             If mblnReply = True Then
-                                strThird = "ASKWHEN"
+                                strCategory = "ASKWHEN"
                             End If
                         End If
                     Case "where"
-                        If iu >= 2 Then
+                        If intWordCount >= 2 Then
                             CHECKWORD("CONTAINWORDS_ASKWHERE", mstrFilterInput)
                             If mblnReply = True Then
-                                strThird = "ASKWHERE"
+                                strCategory = "ASKWHERE"
                             End If
                         End If
                     Case "why"
-                        If iu >= 2 Then
+                        If intWordCount >= 2 Then
                             CHECKWORD("CONTAINWORDS_ASKWHY", mstrFilterInput)
                             If mblnReply = True Then
-                                strThird = "ASKWHY"
+                                strCategory = "ASKWHY"
                             End If
                         End If
                     Case "how"
-                        If iu >= 2 Then
+                        If intWordCount >= 2 Then
                             CHECKWORD("CONTAINWORDS_ASKHOW", mstrFilterInput)
                             If mblnReply = True Then
-                                strThird = "ASKHOW"
+                                strCategory = "ASKHOW"
                             End If
                         End If
                 End Select
@@ -937,7 +937,7 @@ Partial Public Class frmMain
                     ' General ask list, used when no opener-specific list matched.
                     CHECKWORD("CONTAINWORDS_ASK", mstrFilterInput)
                     If mblnReply = True Then
-                        strThird = "ASK"
+                        strCategory = "ASK"
                     End If
                 End If
             End If
@@ -951,7 +951,7 @@ Partial Public Class frmMain
                 If blnSearchTopic = False Then
                     CHECKWORD("CONTAINWORDS_ASKTELLME", mstrFilterInput)
                     If mblnReply = True Then
-                        strThird = "ASKTELLMEABOUT"
+                        strCategory = "ASKTELLMEABOUT"
                     End If
                 End If
             End If
@@ -1017,9 +1017,9 @@ PROCESS_ASK_END:
                 ' whether the log records the category or a StartWithWords supersession of it.
                 CHECKWORD("STARTWITHWORDS", mstrFilterInput)
                 If mblnOverwrite = False Then
-                    mstrDisplayAllType = mstrDisplayAllType & strThird & "[" & mintReplyID & "]"
+                    mstrDisplayAllType = mstrDisplayAllType & strCategory & "[" & mintReplyID & "]"
                 Else
-                    mstrDisplayAllType = mstrDisplayAllType & "StartWithWords-Supercede(" & strThird & ")" & "[" & mintReplyID & "]"
+                    mstrDisplayAllType = mstrDisplayAllType & "StartWithWords-Supercede(" & strCategory & ")" & "[" & mintReplyID & "]"
                 End If
             End If
         End If

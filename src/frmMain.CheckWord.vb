@@ -25,7 +25,7 @@ Partial Public Class frmMain
         Dim OleDbCommand As OleDb.OleDbCommand
         Dim OLEDBConnection As OleDb.OleDbConnection
         Dim OleDbReader As OleDb.OleDbDataReader
-        Dim strWord As String = ""
+        Dim strSQL As String = ""
         ' Only the LIKE queries take a parameter; the other tables are read whole and filtered in
         ' memory below.
         Dim blnWordParam As Boolean = False
@@ -35,7 +35,7 @@ Partial Public Class frmMain
         Select Case vstrType
 
             Case "LEARNDATABASE"
-                strWord = "SELECT * FROM tblSentence WHERE Word LIKE ?"
+                strSQL = "SELECT * FROM tblSentence WHERE Word LIKE ?"
                 blnWordParam = True
 
             ' ASK, PERSON and YESNO_TAKEOFF work only on in-memory arrays, so they jump past the
@@ -43,146 +43,146 @@ Partial Public Class frmMain
             ' connection, command and reader are never created for them and the cleanup at the end
             ' would fail on Nothing.
             Case "ASK"
-                GoTo Continue1
+                GoTo ReadResults
 
             Case "PERSON"
-                GoTo Continue1
+                GoTo ReadResults
 
             Case "YES"
-                strWord = "SELECT * FROM tblYes WHERE Word LIKE ?"
+                strSQL = "SELECT * FROM tblYes WHERE Word LIKE ?"
                 blnWordParam = True
 
             Case "NO"
-                strWord = "SELECT * FROM tblNo WHERE Word LIKE ?"
+                strSQL = "SELECT * FROM tblNo WHERE Word LIKE ?"
                 blnWordParam = True
 
             Case "WHY"
-                strWord = "SELECT * FROM tblWhy WHERE Word LIKE ?"
+                strSQL = "SELECT * FROM tblWhy WHERE Word LIKE ?"
                 blnWordParam = True
 
             Case "DOUBT"
-                strWord = "SELECT * FROM tblDoubt WHERE Word LIKE ?"
+                strSQL = "SELECT * FROM tblDoubt WHERE Word LIKE ?"
                 blnWordParam = True
 
             Case "ELABORATE"
-                strWord = "SELECT * FROM tblElaborate WHERE Word LIKE ?"
+                strSQL = "SELECT * FROM tblElaborate WHERE Word LIKE ?"
                 blnWordParam = True
 
             Case "YESNO_TAKEOFF"
-                GoTo Continue1
+                GoTo ReadResults
 
             Case "WORDSEEK"
                 ' The id is converted to Integer before it joins the SQL text, so a non-numeric
                 ' vstrWord throws InvalidCastException before any query runs.
-                strWord = "SELECT * FROM tblWordSeek WHERE SeekID=" & CType(vstrWord, Integer)
+                strSQL = "SELECT * FROM tblWordSeek WHERE SeekID=" & CType(vstrWord, Integer)
 
             Case "RAISE_TOPIC"
-                strWord = "SELECT * FROM tblTopic WHERE Word LIKE ?"
+                strSQL = "SELECT * FROM tblTopic WHERE Word LIKE ?"
                 blnWordParam = True
 
             Case "CORRECT_CONTAIN"
                 ' Rows come highest RANK first, and each row tests the text already rewritten by
                 ' the rows before it, so rank decides which correction wins when two overlap.
-                strWord = "SELECT * FROM tblCorrectionContain ORDER BY RANK DESC"
+                strSQL = "SELECT * FROM tblCorrectionContain ORDER BY RANK DESC"
 
             Case "CORRECT_STARTWITH"
-                strWord = "SELECT * FROM tblCorrectionStartWith ORDER BY RANK DESC"
+                strSQL = "SELECT * FROM tblCorrectionStartWith ORDER BY RANK DESC"
 
             Case "EXACTWORD"
-                strWord = "SELECT * FROM tblExactWord WHERE Word LIKE ?"
+                strSQL = "SELECT * FROM tblExactWord WHERE Word LIKE ?"
                 blnWordParam = True
 
             Case "CONTAIN2WORDS"
                 ' Every row is read and the matching done in memory, so the whole table is fetched
                 ' on each call.
-                strWord = "SELECT * FROM tblContainBothWords"
+                strSQL = "SELECT * FROM tblContainBothWords"
 
             Case "CONTAIN3WORDS"
-                strWord = "SELECT * FROM tblContain3Words"
+                strSQL = "SELECT * FROM tblContain3Words"
 
             Case "STARTENDWITHWORDS"
-                strWord = "SELECT * FROM tblStartEndWithWords"
+                strSQL = "SELECT * FROM tblStartEndWithWords"
 
             Case "STARTWITHWORDS"
-                strWord = "SELECT * FROM tblStartWithWords"
+                strSQL = "SELECT * FROM tblStartWithWords"
 
             Case "ENDWITHWORDS"
-                strWord = "SELECT * FROM tblEndWithWords"
+                strSQL = "SELECT * FROM tblEndWithWords"
 
             Case "CONTAINWORDS"
-                strWord = "SELECT * FROM tblContainWords"
+                strSQL = "SELECT * FROM tblContainWords"
 
             Case "CONTAINWORDS_ASK"
-                strWord = "SELECT * FROM tblContainWordsAsk"
+                strSQL = "SELECT * FROM tblContainWordsAsk"
 
             Case "CONTAINWORDS_ASKSELF"
-                strWord = "SELECT * FROM tblContainWordsAskSelf"
+                strSQL = "SELECT * FROM tblContainWordsAskSelf"
 
             Case "CONTAINWORDS_ASKAREWHYYOU"
-                strWord = "SELECT * FROM tblContainWordsAskAreWhyYou"
+                strSQL = "SELECT * FROM tblContainWordsAskAreWhyYou"
 
             Case "CONTAINWORDS_ASKYOUOBJ"
-                strWord = "SELECT * FROM tblContainWordsAskYouObj"
+                strSQL = "SELECT * FROM tblContainWordsAskYouObj"
 
             Case "CONTAINWORDS_ASKCANSELF"
-                strWord = "SELECT * FROM tblContainWordsAskCanSelf"
+                strSQL = "SELECT * FROM tblContainWordsAskCanSelf"
 
             Case "CONTAINWORDS_ASKCANYOU"
-                strWord = "SELECT * FROM tblContainWordsAskDoCanYou"
+                strSQL = "SELECT * FROM tblContainWordsAskDoCanYou"
 
             Case "CONTAINWORDS_ASKDOYOULIKEWANT"
-                strWord = "SELECT * FROM tblContainWordsAskDoYouLikeWant"
+                strSQL = "SELECT * FROM tblContainWordsAskDoYouLikeWant"
 
             Case "CONTAINWORDS_ASKDOYOUHAVE"
-                strWord = "SELECT * FROM tblContainWordsAskDoYouHave"
+                strSQL = "SELECT * FROM tblContainWordsAskDoYouHave"
 
             Case "CONTAINWORDS_ASKWHAT"
-                strWord = "SELECT * FROM tblContainWordsAskWhat"
+                strSQL = "SELECT * FROM tblContainWordsAskWhat"
 
             Case "CONTAINWORDS_ASKWHERE"
-                strWord = "SELECT * FROM tblContainWordsAskWhere"
+                strSQL = "SELECT * FROM tblContainWordsAskWhere"
 
             Case "CONTAINWORDS_ASKWHO"
-                strWord = "SELECT * FROM tblContainWordsAskWho"
+                strSQL = "SELECT * FROM tblContainWordsAskWho"
 
             Case "CONTAINWORDS_ASKWHEN"
-                strWord = "SELECT * FROM tblContainWordsAskWhen"
+                strSQL = "SELECT * FROM tblContainWordsAskWhen"
 
             Case "CONTAINWORDS_ASKWHY"
-                strWord = "SELECT * FROM tblContainWordsAskWhy"
+                strSQL = "SELECT * FROM tblContainWordsAskWhy"
 
             Case "CONTAINWORDS_ASKHOW"
-                strWord = "SELECT * FROM tblContainWordsAskHow"
+                strSQL = "SELECT * FROM tblContainWordsAskHow"
 
             Case "CONTAINWORDS_ASKWHYSELF"
-                strWord = "SELECT * FROM tblContainWordsAskWhySelf"
+                strSQL = "SELECT * FROM tblContainWordsAskWhySelf"
 
             Case "CONTAINWORDS_ASKTELLME"
-                strWord = "SELECT * FROM tblContainWordsAskTellMeAbout"
+                strSQL = "SELECT * FROM tblContainWordsAskTellMeAbout"
 
             Case "CONTAINWORDS_PERSONSELF"
-                strWord = "SELECT * FROM tblContainWordsPersonSelf"
+                strSQL = "SELECT * FROM tblContainWordsPersonSelf"
 
             Case "CONTAINWORDS_PERSONSELFDONT"
-                strWord = "SELECT * FROM tblContainWordsPersonSelfDont"
+                strSQL = "SELECT * FROM tblContainWordsPersonSelfDont"
 
             Case "CONTAINWORDS_PERSONSELFFEEL"
-                strWord = "SELECT * FROM tblContainWordsPersonSelfFeel"
+                strSQL = "SELECT * FROM tblContainWordsPersonSelfFeel"
 
             Case "CONTAINWORDS_PERSONSELFHAVE"
-                strWord = "SELECT * FROM tblContainWordsPersonSelfHave"
+                strSQL = "SELECT * FROM tblContainWordsPersonSelfHave"
 
             Case "CONTAINWORDS_PERSONSELFLIKE"
-                strWord = "SELECT * FROM tblContainWordsPersonSelfLike"
+                strSQL = "SELECT * FROM tblContainWordsPersonSelfLike"
 
             Case "CONTAINWORDS_PERSONSELFWANT"
-                strWord = "SELECT * FROM tblContainWordsPersonSelfWant"
+                strSQL = "SELECT * FROM tblContainWordsPersonSelfWant"
 
             Case "CONTAINWORDS_PERSONYOU"
-                strWord = "SELECT * FROM tblContainWordsPersonYou"
+                strSQL = "SELECT * FROM tblContainWordsPersonYou"
 
             Case "CONTAINWORDS_PERSONOTHER"
-                strWord = "SELECT * FROM tblContainWordsPersonOther"
+                strSQL = "SELECT * FROM tblContainWordsPersonOther"
 
             Case Else
                 MsgBox("Error in GETDATA: " & vstrType)
@@ -196,12 +196,12 @@ Partial Public Class frmMain
         Else
             ' pstrDir is joined straight to the file name, so it must end with a path separator.
             ' Learn.MDB is opened without a password, Resource.MDB with pstrResourcePword.
-            strConnect = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & pstrDir & "Resource.MDB;Jet OLEDB:Database Password=" & pstrResourcePword & ""
+            strConnect = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & pstrDir & "Resource.MDB;Jet OLEDB:Database Password=" & pstrResourcePword
         End If
 
         OLEDBConnection = New OleDb.OleDbConnection(strConnect)
 
-        OleDbCommand = New OleDb.OleDbCommand(strWord, OLEDBConnection)
+        OleDbCommand = New OleDb.OleDbCommand(strSQL, OLEDBConnection)
 
         If blnWordParam Then
             ' OLE DB binds parameters by position to the ? marker, so the name given here is not
@@ -224,7 +224,7 @@ Partial Public Class frmMain
 
         intFoundKey = 0
 
-Continue1:
+ReadResults:
         Select Case vstrType
             Case "ASK"
                 Do
@@ -790,7 +790,6 @@ Continue1:
 
             Case "YES"
                 Dim inthighestRank As Integer = 0
-                Dim blnhighestFound As Boolean = False
                 While OleDbReader.Read = True
                     ' Any row returned by the LIKE query counts as a yes, whatever its rank. The
                     ' flag is only set, never cleared, here.
@@ -827,7 +826,6 @@ Continue1:
 
             Case "NO"
                 Dim inthighestRank As Integer = 0
-                Dim blnhighestFound As Boolean = False
 
                 While OleDbReader.Read = True
                     ' Any returned row counts as a no, whatever its rank; the flag is only set
@@ -864,7 +862,6 @@ Continue1:
 
             Case "WHY"
                 Dim inthighestRank As Integer = 0
-                Dim blnhighestFound As Boolean = False
 
                 While OleDbReader.Read = True
                     If OleDbReader.Item("RankRate") > inthighestRank Then
@@ -899,7 +896,6 @@ Continue1:
 
             Case "DOUBT"
                 Dim inthighestRank As Integer = 0
-                Dim blnhighestFound As Boolean = False
 
                 While OleDbReader.Read = True
                     ' Any returned row counts as doubt, whatever its rank; the flag is only set
@@ -934,7 +930,6 @@ Continue1:
 
             Case "ELABORATE"
                 Dim inthighestRank As Integer = 0
-                Dim blnhighestFound As Boolean = False
 
                 While OleDbReader.Read = True
                     ' Any returned row counts as a request to elaborate, whatever its rank; the

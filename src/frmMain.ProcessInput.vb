@@ -8,7 +8,7 @@ Partial Public Class frmMain
     Public Sub PROCESSINPUT()
         Dim intCount As Integer
         Dim intWordLoop As Integer
-        Dim strUserName As String = ""
+        Dim strReplies As String = ""
 
         mstrDisplayAllType = ""
 
@@ -272,10 +272,9 @@ Partial Public Class frmMain
 
 
 NEXTSENTENCE:
-            ' strUserName collects every sentence's reply, each prefixed by a space. It does not
-            ' hold the user's name.
+            ' strReplies collects every sentence's reply, each prefixed by a space.
             If mblnReply = True Then
-                strUserName &= " " & mstrReply
+                strReplies &= " " & mstrReply
             End If
 
             ' All per-sentence flags are cleared here so a match in one sentence cannot carry into
@@ -302,7 +301,7 @@ NEXTSENTENCE:
         Next
         ' Empty only when no sentence in the line got a reply. At five or more such turns the
         ' topic changes instead of a standard reply being given.
-        If strUserName = "" Then
+        If strReplies = "" Then
             mintReplyNotFound = mintReplyNotFound + 1
             If mintReplyNotFound >= 5 Then
                 mblnReply5NotFound = True
@@ -315,8 +314,8 @@ NEXTSENTENCE:
             End If
         End If
 
-        If strUserName <> "" Then
-            DISPLAYTALK(strUserName, mstrDisplayAllType)
+        If strReplies <> "" Then
+            DISPLAYTALK(strReplies, mstrDisplayAllType)
         End If
 
     End Sub
@@ -455,10 +454,10 @@ NEXTSENTENCE:
         ' of a run is kept: "very very very" becomes " ", " ", "very".
         If mastrWord.GetUpperBound(0) > 0 Then
 
-            Dim intCount8 As Integer
-            For intCount8 = 0 To mastrWord.GetUpperBound(0) - 1
-                If mastrWord(intCount8) = mastrWord(intCount8 + 1) Then
-                    mastrWord(intCount8) = " "
+            Dim intWord As Integer
+            For intWord = 0 To mastrWord.GetUpperBound(0) - 1
+                If mastrWord(intWord) = mastrWord(intWord + 1) Then
+                    mastrWord(intWord) = " "
                 End If
             Next
         End If

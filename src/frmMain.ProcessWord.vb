@@ -78,44 +78,36 @@ Partial Public Class frmMain
     ''' non-empty word, whatever its type, ends in RECOMBINEWORDS, even when nothing changed.
     ''' </summary>
     Public Sub PROCESSWORD(ByVal vintWord As Integer, _
-                           ByVal vintType As String)
+                           ByVal vintType As Integer)
         'This subroutine actually will extract unwanted stuff
 
         Dim lintTmpPos As Integer
         Dim lintTmpLength As Integer
 
-        Dim lintTh As Integer
-        Dim lintThPos As Integer
-        Dim lstrThValue As String
+        Dim lintPercentPos As Integer
+        Dim lintLastPos As Integer
+        Dim lstrAmount As String
 
         Dim lintAmpSign As Integer
-        Dim lintAmpPos As Integer
         Dim lintAmpCt As Integer
 
         Dim lintLessPos As Integer
-        Dim lintLessTh As Integer
         Dim lintLessCt As Integer
 
-        Dim lintMoreSign As Integer
         Dim lintMorePos As Integer
         Dim lintMoreCt As Integer
 
-        Dim lintEqual As Integer
         Dim lintEqualPos As Integer
         Dim lintEqualCt As Integer
 
         Dim lintQTkChr As Integer
 
-        Dim lintPlus As Integer
         Dim lintPlusPos As Integer
         Dim lintPlusCt As Integer
-        Dim lintMinus As Integer
         Dim lintMinusPos As Integer
         Dim lintMinusCt As Integer
-        Dim lintMult As Integer
         Dim lintMultPos As Integer
         Dim lintMultCt As Integer
-        Dim lintDiv As Integer
         Dim lintDivPos As Integer
         Dim lintDivCt As Integer
 
@@ -164,7 +156,6 @@ Partial Public Class frmMain
                     End Select
                 Next lintTmpPos
 
-                mastrWord(vintWord).Trim()
                 Call REMOVESPACES(mastrWord(vintWord))
 
 
@@ -217,9 +208,9 @@ Partial Public Class frmMain
 
                         ' Mid with a length past the end simply returns the rest of the word
                         ' after the $.
-                        lstrThValue = Mid(mastrWord(vintWord), 2, lintTmpLength)
+                        lstrAmount = Mid(mastrWord(vintWord), 2, lintTmpLength)
 
-                        If IsNumeric(lstrThValue) = False Then
+                        If IsNumeric(lstrAmount) = False Then
                             Mid(mastrWord(vintWord), 1) = " "
                             Call REMOVESPACES(mastrWord(vintWord))
                         End If
@@ -248,25 +239,25 @@ Partial Public Class frmMain
                     ' A lone "%" becomes "_", the same as the lone "$" in case 3.
                     mastrWord(vintWord) = "_"
                 Else
-                    lintTh = 0
-                    lintThPos = mastrWord(vintWord).Length
+                    lintPercentPos = 0
+                    lintLastPos = mastrWord(vintWord).Length
                     ' A trailing % survives only after a number. "50%" stays, while "word%"
                     ' becomes "word " before REMOVESPACES.
-                    If Mid(mastrWord(vintWord), lintThPos) = "%" Then
-                        lstrThValue = Mid(mastrWord(vintWord), 1, lintThPos - 1)
-                        If IsNumeric(lstrThValue) = False Then
-                            Mid(mastrWord(vintWord), lintThPos) = " "
+                    If Mid(mastrWord(vintWord), lintLastPos) = "%" Then
+                        lstrAmount = Mid(mastrWord(vintWord), 1, lintLastPos - 1)
+                        If IsNumeric(lstrAmount) = False Then
+                            Mid(mastrWord(vintWord), lintLastPos) = " "
                             Call REMOVESPACES(mastrWord(vintWord))
                         End If
                     Else
                         Do
                             ' Each % from the second character on is blanked in turn until
                             ' IndexOf returns -1.
-                            lintTh = mastrWord(vintWord).IndexOf("%", 1)
-                            If lintTh = -1 Then
+                            lintPercentPos = mastrWord(vintWord).IndexOf("%", 1)
+                            If lintPercentPos = -1 Then
                                 Exit Do
                             Else
-                                Mid(mastrWord(vintWord), lintTh + 1) = " "
+                                Mid(mastrWord(vintWord), lintPercentPos + 1) = " "
                                 Call REMOVESPACES(mastrWord(vintWord))
                             End If
                         Loop
@@ -281,7 +272,6 @@ Partial Public Class frmMain
                 If mastrWord(vintWord) = "&" Then 'change & to and
                     mastrWord(vintWord) = "and"
                 Else
-                    lintAmpPos = 0
                     lintAmpCt = 0
                     'If in the case of frozen foods we wish to eliminate the & sign in groceries
                     'who wish to refer to this sort shop by its proper name i.e. 'frozen&meats or frozen & meats'
@@ -312,21 +302,20 @@ Partial Public Class frmMain
                     mastrWord(vintWord) = "less than"
                 Else
                     lintLessCt = 0
-                    lintLessTh = 0
                     'If in the case of a set of accounting books, clients who wish to refer 
                     'to a set as say 'basic<advanced or basic < advanced'
                     For lintLessPos = 1 To mastrWord(vintWord).Length
-                        If Mid(mastrWord(vintWord), lintLessPos, 1) = "<" Then lintLessTh += 1
+                        If Mid(mastrWord(vintWord), lintLessPos, 1) = "<" Then lintLessCt += 1
                     Next
 
-                    If lintLessTh <> 0 Then
-                        If lintLessTh = 1 Then
+                    If lintLessCt <> 0 Then
+                        If lintLessCt = 1 Then
                             ' "1<2" becomes "1 less than 2". A leading symbol leaves a leading
                             ' space: "<5" becomes " less than 5".
                             mastrWord(vintWord) = mastrWord(vintWord).Replace("<", " less than ")
                         End If
 
-                        If lintLessTh > 1 Then
+                        If lintLessCt > 1 Then
                             mastrWord(vintWord) = mastrWord(vintWord).Replace("<", " ")
                             Call REMOVESPACES(mastrWord(vintWord))
                         End If
@@ -342,7 +331,6 @@ Partial Public Class frmMain
 
                     mastrWord(vintWord) = "more than"
                 Else
-                    lintMoreSign = 0
                     lintMoreCt = 0
                     'If in the case of a set of accounting books, clients who wish to refer 
                     'to a set as say 'basic>advanced etc.
@@ -373,7 +361,6 @@ Partial Public Class frmMain
                 If mastrWord(vintWord) = "=" Then 'change = to equal
                     mastrWord(vintWord) = "equal"
                 Else
-                    lintEqual = 0
                     lintEqualCt = 0
                     'If in case of creative arts who create designs and fabrics with 
                     'patterns which reflect infinity say x = x arranged as xxxx or whatever
@@ -434,7 +421,6 @@ Partial Public Class frmMain
                 If mastrWord(vintWord) = "+" Then 'change + to plus
                     mastrWord(vintWord) = "plus"
                 Else
-                    lintPlus = 0
                     lintPlusCt = 0
                     For lintPlusPos = 1 To mastrWord(vintWord).Length
                         If Mid(mastrWord(vintWord), lintPlusPos, 1) = "+" Then lintPlusCt += 1
@@ -457,7 +443,6 @@ Partial Public Class frmMain
                 If mastrWord(vintWord) = "-" Then 'change - to minus
                     mastrWord(vintWord) = "minus"
                 Else
-                    lintMinus = 0
                     lintMinusCt = 0
                     For lintMinusPos = 1 To mastrWord(vintWord).Length
                         If Mid(mastrWord(vintWord), lintMinusPos, 1) = "-" Then lintMinusCt += 1
@@ -481,7 +466,6 @@ Partial Public Class frmMain
                 If mastrWord(vintWord) = "*" Then 'change * to times
                     mastrWord(vintWord) = "times"
                 Else
-                    lintMult = 0
                     lintMultCt = 0
                     For lintMultPos = 1 To mastrWord(vintWord).Length
                         If Mid(mastrWord(vintWord), lintMultPos, 1) = "*" Then lintMultCt += 1
@@ -504,7 +488,6 @@ Partial Public Class frmMain
                 If mastrWord(vintWord) = "/" Then 'change / to divide
                     mastrWord(vintWord) = "divide"
                 Else
-                    lintDiv = 0
                     lintDivCt = 0
                     For lintDivPos = 1 To mastrWord(vintWord).Length
                         If Mid(mastrWord(vintWord), lintDivPos, 1) = "/" Then lintDivCt += 1

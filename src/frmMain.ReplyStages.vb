@@ -24,9 +24,7 @@ Partial Public Class frmMain
         'so replacewords will be used to convert all words is neccessary types of contraction
 
         Dim intWordCount As Integer
-        Dim strFirst4Words As String
-
-        Dim strTempInput As String = ""
+        Dim strOpening As String
 
         'due to the simple logic being applied (see below), convertwords for person will be at the last step
         'if something is missing and no reply output occurs, convertwords for person will give unpredicted results
@@ -45,10 +43,10 @@ Partial Public Class frmMain
         If intWordCount >= 4 Then
             ' The four-word openings run before the shorter ones, so "i think you are ..." goes to
             ' PERSONYOU instead of falling to the single-word "i" case and PERSONSELF.
-            strFirst4Words = mastrWord(0) & " " & mastrWord(1) & " " & mastrWord(2) & " " & mastrWord(3)
+            strOpening = mastrWord(0) & " " & mastrWord(1) & " " & mastrWord(2) & " " & mastrWord(3)
 
             'note: for this particular reply, ELIZA assume user does not mean to insult or to mock her
-            Select Case strFirst4Words
+            Select Case strOpening
 
                 Case "i think you are", "i suppose you are", "i guess you are"
                     CHECKWORD("CONTAINWORDS_PERSONYOU", mstrFilterInput)
@@ -66,10 +64,10 @@ Partial Public Class frmMain
             ' mblnReply is False.
             If mstrReply = "" Then
                 If intWordCount >= 3 Then
-                    strFirst4Words = mastrWord(0) & " " & mastrWord(1) & " " & mastrWord(2)
+                    strOpening = mastrWord(0) & " " & mastrWord(1) & " " & mastrWord(2)
 
                     'note: for this particular reply, ELIZA assume user does not mean to insult or to mock her
-                    Select Case strFirst4Words
+                    Select Case strOpening
 
                         Case "i am feeling", "i am experiencing", "i am sensing"
                             CHECKWORD("CONTAINWORDS_PERSONSELFFEEL", mstrFilterInput)
@@ -91,10 +89,10 @@ Partial Public Class frmMain
                 If mblnReply = False Then
                     If mstrReply = "" Then
                         If intWordCount >= 2 Then
-                            strFirst4Words = mastrWord(0) & " " & mastrWord(1)
+                            strOpening = mastrWord(0) & " " & mastrWord(1)
 
                             'note: for this particular reply, ELIZA assume user does not mean to insult or to mock her
-                            Select Case strFirst4Words
+                            Select Case strOpening
 
                                 Case "i like", "i favour", "i prefer", "i love"
                                     CHECKWORD("CONTAINWORDS_PERSONSELFLIKE", mstrFilterInput)
@@ -280,10 +278,7 @@ FinalScreening:
         ' This is reset so that a True left by an earlier stage is not taken as a match here.
         mblnReply = False
 
-        Dim intWordCount As Integer
-
         mastrWord = mstrFilterInput.Split(" ")
-        intWordCount = mastrWord.GetUpperBound(0) + 1
 
         'reply in general will not reword input into the advanced pronouns
 

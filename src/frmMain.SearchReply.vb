@@ -61,7 +61,6 @@ Partial Public Class frmMain
                     mstrTopicExtract = "X"
                     mstrTopicExtract2 = "X"
                 Else
-                    Dim blnSwitched As Boolean = False
                     mstrTopicExtract2 = strwork
                     mstrTopicExtract2 = " " & mstrTopicExtract2 & " " 'Begin conjugation process
                     ' " i am " is swapped before " i " so "i am" becomes "you are" and never "you
@@ -116,7 +115,6 @@ Partial Public Class frmMain
                         mstrTopicExtract = "X"
                         mstrTopicExtract2 = "X"
                     Else
-                        Dim blnSwitched As Boolean = False
                         mstrTopicExtract2 = strwork
                         mstrTopicExtract2 = " " & mstrTopicExtract2 & " " 'Begin conjugation process
                         mstrTopicExtract2 = mstrTopicExtract2.Replace(" i have ", " YOU HAVE ")
@@ -153,7 +151,6 @@ Partial Public Class frmMain
                     ' "my dog is sick" and topic "is", intPos is 7 and strTemp is "my dog".
                     strTemp = Mid(mstrFilterInput, 1, intPos - 1)
                     If strTemp <> "" Then
-                        Dim blnSwitched As Boolean = False
                         mstrTopicExtract2 = strTemp
                         mstrTopicExtract2 = " " & mstrTopicExtract2 & " " 'Begin conjugation process
                         mstrTopicExtract2 = mstrTopicExtract2.Replace(" i have ", " YOU HAVE ")
@@ -240,36 +237,34 @@ Partial Public Class frmMain
         ' CommandTimeout is in seconds.
         dbcom.CommandTimeout = 10
         dbcon.Open()
-        Dim choice As OleDbDataReader = dbcom.ExecuteReader()
-        Dim lngStore As Integer = 0
+        Dim rdReply As OleDbDataReader = dbcom.ExecuteReader()
+        Dim intStore As Integer = 0
 
         'read reply topic and add to arrays where topic is selected
         Dim _
-            aryReply1(50) As String,
-            aryReply2(50) As String,
-            aryReply3(50) As String,
-            aryReply4(50) As Boolean,
-            aryReply5(50) As Integer,
-            aryReply6(50) As Integer,
-            aryReply7(50) As Integer,
-            aryReply8(50) As Integer,
-            aryReply9(50) As Integer,
-            aryReply10(50) As Integer
+            astrReplyID(50) As String,
+            astrReplyText(50) As String,
+            astrReplyCategory(50) As String,
+            ablnReplyRude(50) As Boolean,
+            aintReplyYesID(50) As Integer,
+            aintReplyNoID(50) As Integer,
+            aintReplyWhyID(50) As Integer,
+            aintReplyDoubtID(50) As Integer,
+            aintReplyElaborateID(50) As Integer,
+            aintReplyWordSeekID(50) As Integer
         Dim _
-            strReplyTemp1(50) As String
+            astrReplyAnimation(50) As String
         Dim _
-            aryReplyTemp1(50) As String,
-            aryReplyTemp2(50) As String,
-            aryReplyTemp3(50) As String,
-            aryReplyTemp4(50) As Boolean,
-            aryReplyTemp5(50) As Integer,
-            aryReplyTemp6(50) As Integer,
-            aryReplyTemp7(50) As Integer,
-            aryReplyTemp8(50) As Integer,
-            aryReplyTemp9(50) As Integer,
-            aryReplyTemp10(50) As Integer
-        Dim _
-            strReplyTemp2(50) As String
+            strReplyID(50) As String,
+            strReplyText(50) As String,
+            strReplyCategory(50) As String,
+            blnReplyRude(50) As Boolean,
+            intReplyYesID(50) As Integer,
+            intReplyNoID(50) As Integer,
+            intReplyWhyID(50) As Integer,
+            intReplyDoubtID(50) As Integer,
+            intReplyElaborateID(50) As Integer,
+            intReplyWordSeekID(50) As Integer
 
         ' mblnReply is only set for IDs below 9000000; it is never cleared here.
         If vintReplyID < 9000000 Then
@@ -278,136 +273,137 @@ Partial Public Class frmMain
 
         ' Rows are stored from index 1 and slot 0 stays unused; the arrays have room for 50 rows.
         Do
-            If Not choice.Read Then
+            If Not rdReply.Read Then
                 Exit Do
             End If
-            lngStore += 1
-            aryReply1(lngStore) = choice("ReplyID")
-            aryReply2(lngStore) = choice("ReplyText")
-            aryReply3(lngStore) = choice("Category")
-            aryReply4(lngStore) = choice("CondRude")
-            aryReply5(lngStore) = choice("CondYesID")
-            aryReply6(lngStore) = choice("CondNoID")
-            aryReply7(lngStore) = choice("CondWhyID")
-            aryReply8(lngStore) = choice("CondDoubtID")
-            aryReply9(lngStore) = choice("CondElaborateID")
-            aryReply10(lngStore) = choice("CondWordSeekID")
+            intStore += 1
+            astrReplyID(intStore) = rdReply("ReplyID")
+            astrReplyText(intStore) = rdReply("ReplyText")
+            astrReplyCategory(intStore) = rdReply("Category")
+            ablnReplyRude(intStore) = rdReply("CondRude")
+            aintReplyYesID(intStore) = rdReply("CondYesID")
+            aintReplyNoID(intStore) = rdReply("CondNoID")
+            aintReplyWhyID(intStore) = rdReply("CondWhyID")
+            aintReplyDoubtID(intStore) = rdReply("CondDoubtID")
+            aintReplyElaborateID(intStore) = rdReply("CondElaborateID")
+            aintReplyWordSeekID(intStore) = rdReply("CondWordSeekID")
         Loop
-        choice.Close()
+        rdReply.Close()
         dbcon.Close()
         ' An ID with no rows leaves the reply as it was.
-        If lngStore = 0 Then Exit Sub
+        If intStore = 0 Then Exit Sub
 
         'check which reply type option is selected and filter as appropriate
-        Dim mblnCheck As Boolean = False
-        Dim lngCount As Integer = 0
+        Dim blnFoundCategoryMatch As Boolean = False
+        Dim intCount As Integer = 0
 
         ' The first checked option wins. Category 1 is standard, 2 rude, 3 humour and 4 wisdom. An
-        ' option that matches no rows clears mblnCheck, so the pick falls back to every row read.
+        ' option that matches no rows clears blnFoundCategoryMatch, so the pick falls back to every
+        ' row read.
         Select Case True
             Case radStandard.Checked
-                mblnCheck = True
-                For c = 1 To lngStore
-                    If aryReply3(c) = 1 Then
-                        lngCount += 1
-                        aryReplyTemp1(lngCount) = aryReply1(c)
-                        aryReplyTemp2(lngCount) = aryReply2(c)
-                        aryReplyTemp3(lngCount) = aryReply3(c)
-                        aryReplyTemp4(lngCount) = aryReply4(c)
-                        aryReplyTemp5(lngCount) = aryReply5(c)
-                        aryReplyTemp6(lngCount) = aryReply6(c)
-                        aryReplyTemp7(lngCount) = aryReply7(c)
-                        aryReplyTemp8(lngCount) = aryReply8(c)
-                        aryReplyTemp9(lngCount) = aryReply9(c)
-                        aryReplyTemp10(lngCount) = aryReply10(c)
+                blnFoundCategoryMatch = True
+                For c = 1 To intStore
+                    If astrReplyCategory(c) = 1 Then
+                        intCount += 1
+                        strReplyID(intCount) = astrReplyID(c)
+                        strReplyText(intCount) = astrReplyText(c)
+                        strReplyCategory(intCount) = astrReplyCategory(c)
+                        blnReplyRude(intCount) = ablnReplyRude(c)
+                        intReplyYesID(intCount) = aintReplyYesID(c)
+                        intReplyNoID(intCount) = aintReplyNoID(c)
+                        intReplyWhyID(intCount) = aintReplyWhyID(c)
+                        intReplyDoubtID(intCount) = aintReplyDoubtID(c)
+                        intReplyElaborateID(intCount) = aintReplyElaborateID(c)
+                        intReplyWordSeekID(intCount) = aintReplyWordSeekID(c)
                     End If
                 Next
-                If lngCount = 0 Then
-                    mblnCheck = False
+                If intCount = 0 Then
+                    blnFoundCategoryMatch = False
                 End If
             Case radRude.Checked
-                mblnCheck = True
-                For c = 1 To lngStore
-                    If aryReply3(c) = 2 Then
-                        lngCount += 1
-                        aryReplyTemp1(lngCount) = aryReply1(c)
-                        aryReplyTemp2(lngCount) = aryReply2(c)
-                        aryReplyTemp3(lngCount) = aryReply3(c)
-                        aryReplyTemp4(lngCount) = aryReply4(c)
-                        aryReplyTemp5(lngCount) = aryReply5(c)
-                        aryReplyTemp6(lngCount) = aryReply6(c)
-                        aryReplyTemp7(lngCount) = aryReply7(c)
-                        aryReplyTemp8(lngCount) = aryReply8(c)
-                        aryReplyTemp9(lngCount) = aryReply9(c)
-                        aryReplyTemp10(lngCount) = aryReply10(c)
-                        strReplyTemp1(lngCount) = strReplyTemp1(c)
+                blnFoundCategoryMatch = True
+                For c = 1 To intStore
+                    If astrReplyCategory(c) = 2 Then
+                        intCount += 1
+                        strReplyID(intCount) = astrReplyID(c)
+                        strReplyText(intCount) = astrReplyText(c)
+                        strReplyCategory(intCount) = astrReplyCategory(c)
+                        blnReplyRude(intCount) = ablnReplyRude(c)
+                        intReplyYesID(intCount) = aintReplyYesID(c)
+                        intReplyNoID(intCount) = aintReplyNoID(c)
+                        intReplyWhyID(intCount) = aintReplyWhyID(c)
+                        intReplyDoubtID(intCount) = aintReplyDoubtID(c)
+                        intReplyElaborateID(intCount) = aintReplyElaborateID(c)
+                        intReplyWordSeekID(intCount) = aintReplyWordSeekID(c)
+                        astrReplyAnimation(intCount) = astrReplyAnimation(c)
                     End If
                 Next
-                If lngCount = 0 Then
-                    mblnCheck = False
+                If intCount = 0 Then
+                    blnFoundCategoryMatch = False
                 End If
 
             Case radHumour.Checked
-                mblnCheck = True
-                For c = 1 To lngStore
-                    If aryReply3(c) = 3 Then
-                        lngCount += 1
-                        aryReplyTemp1(lngCount) = aryReply1(c)
-                        aryReplyTemp2(lngCount) = aryReply2(c)
-                        aryReplyTemp3(lngCount) = aryReply3(c)
-                        aryReplyTemp4(lngCount) = aryReply4(c)
-                        aryReplyTemp5(lngCount) = aryReply5(c)
-                        aryReplyTemp6(lngCount) = aryReply6(c)
-                        aryReplyTemp7(lngCount) = aryReply7(c)
-                        aryReplyTemp8(lngCount) = aryReply8(c)
-                        aryReplyTemp9(lngCount) = aryReply9(c)
-                        aryReplyTemp10(lngCount) = aryReply10(c)
-                        strReplyTemp1(lngCount) = strReplyTemp1(c)
+                blnFoundCategoryMatch = True
+                For c = 1 To intStore
+                    If astrReplyCategory(c) = 3 Then
+                        intCount += 1
+                        strReplyID(intCount) = astrReplyID(c)
+                        strReplyText(intCount) = astrReplyText(c)
+                        strReplyCategory(intCount) = astrReplyCategory(c)
+                        blnReplyRude(intCount) = ablnReplyRude(c)
+                        intReplyYesID(intCount) = aintReplyYesID(c)
+                        intReplyNoID(intCount) = aintReplyNoID(c)
+                        intReplyWhyID(intCount) = aintReplyWhyID(c)
+                        intReplyDoubtID(intCount) = aintReplyDoubtID(c)
+                        intReplyElaborateID(intCount) = aintReplyElaborateID(c)
+                        intReplyWordSeekID(intCount) = aintReplyWordSeekID(c)
+                        astrReplyAnimation(intCount) = astrReplyAnimation(c)
                     End If
                 Next
-                If lngCount = 0 Then
-                    mblnCheck = False
+                If intCount = 0 Then
+                    blnFoundCategoryMatch = False
                 End If
 
             Case radWisdom.Checked
-                mblnCheck = True
-                For c = 1 To lngStore
-                    If aryReply3(c) = 4 Then
-                        lngCount += 1
-                        aryReplyTemp1(lngCount) = aryReply1(c)
-                        aryReplyTemp2(lngCount) = aryReply2(c)
-                        aryReplyTemp3(lngCount) = aryReply3(c)
-                        aryReplyTemp4(lngCount) = aryReply4(c)
-                        aryReplyTemp5(lngCount) = aryReply5(c)
-                        aryReplyTemp6(lngCount) = aryReply6(c)
-                        aryReplyTemp7(lngCount) = aryReply7(c)
-                        aryReplyTemp8(lngCount) = aryReply8(c)
-                        aryReplyTemp9(lngCount) = aryReply9(c)
-                        aryReplyTemp10(lngCount) = aryReply10(c)
-                        strReplyTemp1(lngCount) = strReplyTemp1(c)
+                blnFoundCategoryMatch = True
+                For c = 1 To intStore
+                    If astrReplyCategory(c) = 4 Then
+                        intCount += 1
+                        strReplyID(intCount) = astrReplyID(c)
+                        strReplyText(intCount) = astrReplyText(c)
+                        strReplyCategory(intCount) = astrReplyCategory(c)
+                        blnReplyRude(intCount) = ablnReplyRude(c)
+                        intReplyYesID(intCount) = aintReplyYesID(c)
+                        intReplyNoID(intCount) = aintReplyNoID(c)
+                        intReplyWhyID(intCount) = aintReplyWhyID(c)
+                        intReplyDoubtID(intCount) = aintReplyDoubtID(c)
+                        intReplyElaborateID(intCount) = aintReplyElaborateID(c)
+                        intReplyWordSeekID(intCount) = aintReplyWordSeekID(c)
+                        astrReplyAnimation(intCount) = astrReplyAnimation(c)
                     End If
                 Next
-                If lngCount = 0 Then
-                    mblnCheck = False
+                If intCount = 0 Then
+                    blnFoundCategoryMatch = False
                 End If
 
-            ' Any tone leaves mblnCheck False, so the reply is drawn from all rows read.
+            ' Any tone leaves blnFoundCategoryMatch False, so the reply is drawn from all rows read.
             Case radAll.Checked
-                mblnCheck = False
+                blnFoundCategoryMatch = False
         End Select
 
         'finally return topic choice
 
-        If mblnCheck = True Then
+        If blnFoundCategoryMatch = True Then
 
             Dim _
-                lngArrOccurance As Integer,
+                intChosen As Integer,
                 blnCondRude As Boolean
 
             'If more than one reply to a subject
-            If lngCount > 1 Then
+            If intCount > 1 Then
                 blnCondRude = False
-                blnCondRude = aryReplyTemp4.Contains(True)
+                blnCondRude = blnReplyRude.Contains(True)
 
                 Dim objNumGen As New clsRandomGenerator
 
@@ -418,105 +414,105 @@ Partial Public Class frmMain
                     Do
                         ' The bounds passed are 1 and one past the last filled index, because the
                         ' arrays are filled from index 1.
-                        objNumGen.GenerateValue(1, lngCount + 1)
-                        lngArrOccurance = objNumGen.randomValue
-                    Loop While aryReplyTemp4(lngArrOccurance) = False
+                        objNumGen.GenerateValue(1, intCount + 1)
+                        intChosen = objNumGen.randomValue
+                    Loop While blnReplyRude(intChosen) = False
                 Else
                     'If no rude replies in array
-                    objNumGen.GenerateValue(1, lngCount + 1)
-                    lngArrOccurance = objNumGen.randomValue
+                    objNumGen.GenerateValue(1, intCount + 1)
+                    intChosen = objNumGen.randomValue
                 End If
 
                 ' {0} in the reply text is replaced by the reply extension text.
-                If aryReplyTemp2(lngArrOccurance).Contains("{0}") Then
+                If strReplyText(intChosen).Contains("{0}") Then
                     'If reply contains reply extension trigger process
-                    mstrReply = aryReplyTemp2(lngArrOccurance).Replace("{0}", mstrReplyExtend)
+                    mstrReply = strReplyText(intChosen).Replace("{0}", mstrReplyExtend)
                 Else
                     'Reply not includes extension trigger
-                    mstrReply = aryReplyTemp2(lngArrOccurance)
+                    mstrReply = strReplyText(intChosen)
                 End If
                 ' The follow-up IDs are copied from the chosen row, so the yes, no, why, doubt,
                 ' elaborate and word-seek answers belong to the reply just picked.
-                mintReplyYesID = aryReplyTemp5(lngArrOccurance)
-                mintReplyNoID = aryReplyTemp6(lngArrOccurance)
-                mintReplyWhyID = aryReplyTemp7(lngArrOccurance)
-                mintReplyDoubtID = aryReplyTemp8(lngArrOccurance)
-                mintReplyElaborateID = aryReplyTemp9(lngArrOccurance)
-                mintReplyWordSeekID = aryReplyTemp10(lngArrOccurance)
-                mstrAnimation = strReplyTemp1(lngArrOccurance)
+                mintReplyYesID = intReplyYesID(intChosen)
+                mintReplyNoID = intReplyNoID(intChosen)
+                mintReplyWhyID = intReplyWhyID(intChosen)
+                mintReplyDoubtID = intReplyDoubtID(intChosen)
+                mintReplyElaborateID = intReplyElaborateID(intChosen)
+                mintReplyWordSeekID = intReplyWordSeekID(intChosen)
+                mstrAnimation = astrReplyAnimation(intChosen)
 
             Else
                 'If only one response
-                If mstrReplyExtend = "X" AndAlso aryReplyTemp2(1).Contains("{0}") Then
+                If mstrReplyExtend = "X" AndAlso strReplyText(1).Contains("{0}") Then
                     'contains reply extension filter trigger word, but no reply extension word put in
                     clsGlassBox.ShowMessage("Contain reply extension, but no extension word put in!", "Error!", MessageBoxIcon.Error,
                                 MessageBoxButtons.OK, MessageBoxDefaultButton.Button1)
                 End If
-                If Not aryReplyTemp2(1).Contains("{0}") Then
-                    mstrReply = aryReplyTemp2(1)
+                If Not strReplyText(1).Contains("{0}") Then
+                    mstrReply = strReplyText(1)
                 Else
-                    mstrReply = aryReplyTemp2(1).Replace("{0}", mstrReplyExtend)
+                    mstrReply = strReplyText(1).Replace("{0}", mstrReplyExtend)
                 End If
-                mintReplyYesID = aryReplyTemp5(1)
-                mintReplyNoID = aryReplyTemp6(1)
-                mintReplyWhyID = aryReplyTemp7(1)
-                mintReplyDoubtID = aryReplyTemp8(1)
-                mintReplyElaborateID = aryReplyTemp9(1)
-                mintReplyWordSeekID = aryReplyTemp10(1)
-                mstrAnimation = strReplyTemp1(1)
+                mintReplyYesID = intReplyYesID(1)
+                mintReplyNoID = intReplyNoID(1)
+                mintReplyWhyID = intReplyWhyID(1)
+                mintReplyDoubtID = intReplyDoubtID(1)
+                mintReplyElaborateID = intReplyElaborateID(1)
+                mintReplyWordSeekID = intReplyWordSeekID(1)
+                mstrAnimation = astrReplyAnimation(1)
             End If
         Else
-            'if not mblnCheck = True
-            If lngStore > 1 Then
+            'if not blnFoundCategoryMatch = True
+            If intStore > 1 Then
                 Dim blnCondRude As Boolean = False
-                blnCondRude = aryReply4.Contains(True)
+                blnCondRude = ablnReplyRude.Contains(True)
 
-                Dim lngArrOccurance As Integer
+                Dim intChosen As Integer
 
                 Dim objNumGen As New clsRandomGenerator
 
                 If blnCondRude = True Then
                     Do
-                        objNumGen.GenerateValue(1, lngStore + 1)
-                        lngArrOccurance = objNumGen.randomValue
-                    Loop While aryReply4(lngArrOccurance) = False
+                        objNumGen.GenerateValue(1, intStore + 1)
+                        intChosen = objNumGen.randomValue
+                    Loop While ablnReplyRude(intChosen) = False
                 Else
-                    objNumGen.GenerateValue(1, lngStore + 1)
-                    lngArrOccurance = objNumGen.randomValue
+                    objNumGen.GenerateValue(1, intStore + 1)
+                    intChosen = objNumGen.randomValue
                 End If
 
-                If aryReply2(lngArrOccurance).Contains("{0}") Then
-                    mstrReply = aryReply2(lngArrOccurance).Replace("{0}", mstrReplyExtend)
+                If astrReplyText(intChosen).Contains("{0}") Then
+                    mstrReply = astrReplyText(intChosen).Replace("{0}", mstrReplyExtend)
                 Else
-                    mstrReply = aryReply2(lngArrOccurance)
+                    mstrReply = astrReplyText(intChosen)
                 End If
-                mintReplyYesID = aryReply5(lngArrOccurance)
-                mintReplyNoID = aryReply6(lngArrOccurance)
-                mintReplyWhyID = aryReply7(lngArrOccurance)
-                mintReplyDoubtID = aryReply8(lngArrOccurance)
-                mintReplyElaborateID = aryReply9(lngArrOccurance)
-                mintReplyWordSeekID = aryReply10(lngArrOccurance)
-                mstrAnimation = strReplyTemp1(lngArrOccurance)
+                mintReplyYesID = aintReplyYesID(intChosen)
+                mintReplyNoID = aintReplyNoID(intChosen)
+                mintReplyWhyID = aintReplyWhyID(intChosen)
+                mintReplyDoubtID = aintReplyDoubtID(intChosen)
+                mintReplyElaborateID = aintReplyElaborateID(intChosen)
+                mintReplyWordSeekID = aintReplyWordSeekID(intChosen)
+                mstrAnimation = astrReplyAnimation(intChosen)
 
             Else
                 'If only one response available
-                If mstrReplyExtend = "X" AndAlso aryReply2(1).Contains("{0}") Then
+                If mstrReplyExtend = "X" AndAlso astrReplyText(1).Contains("{0}") Then
                     'Reply contains extension filter trigger, but no reply extension word put in
                     clsGlassBox.ShowMessage("Contain reply extension, but no extension word put in!", "Error!", MessageBoxIcon.Error,
                                 MessageBoxButtons.OK, MessageBoxDefaultButton.Button1)
                 End If
-                If Not aryReply2(1).Contains("{0}") Then
-                    mstrReply = aryReply2(1)
+                If Not astrReplyText(1).Contains("{0}") Then
+                    mstrReply = astrReplyText(1)
                 Else
-                    mstrReply = aryReply2(1).Replace("{0}", mstrReplyExtend)
+                    mstrReply = astrReplyText(1).Replace("{0}", mstrReplyExtend)
                 End If
-                mintReplyYesID = aryReply5(1)
-                mintReplyNoID = aryReply6(1)
-                mintReplyWhyID = aryReply7(1)
-                mintReplyDoubtID = aryReply8(1)
-                mintReplyElaborateID = aryReply9(1)
-                mintReplyWordSeekID = aryReply10(1)
-                mstrAnimation = strReplyTemp1(1)
+                mintReplyYesID = aintReplyYesID(1)
+                mintReplyNoID = aintReplyNoID(1)
+                mintReplyWhyID = aintReplyWhyID(1)
+                mintReplyDoubtID = aintReplyDoubtID(1)
+                mintReplyElaborateID = aintReplyElaborateID(1)
+                mintReplyWordSeekID = aintReplyWordSeekID(1)
+                mstrAnimation = astrReplyAnimation(1)
 
             End If
         End If

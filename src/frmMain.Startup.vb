@@ -176,17 +176,16 @@ Partial Public Class frmMain
         ' The Jet 4.0 OLE DB provider only exists for 32-bit processes, so the program must run as
         ' 32-bit to open Resource.mdb.
         strDB = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & pstrDir & "Resource.mdb;Jet OLEDB:Database Password=" & pstrResourcePword
-        strSQL = ""
         strSQL = "SELECT * FROM ZtblBotInfoSetup"
 
         Dim cnnAccess As New OleDbConnection(strDB)
-        Dim cmmRestock As New OleDbCommand(strSQL, cnnAccess)
+        Dim cmmBotInfo As New OleDbCommand(strSQL, cnnAccess)
 
         ' The query is allowed 10 seconds before it times out.
-        cmmRestock.CommandTimeout = 10
+        cmmBotInfo.CommandTimeout = 10
         cnnAccess.Open()
 
-        objReader = cmmRestock.ExecuteReader
+        objReader = cmmBotInfo.ExecuteReader
 
         ' Every row overwrites the same fields, so the last row wins and an empty table leaves
         ' them all Nothing. Each column must be non-null, because DBNull cannot be stored in a

@@ -26,13 +26,12 @@ Partial Public Class frmMain
         Dim adptReply As OleDbDataAdapter
         Dim rdReply As OleDbDataReader
 
-        Dim intA As Integer
+        Dim intRowCount As Integer
 
         Dim strConnect As String
 
         sSelect = "SELECT * FROM tblReplyTopic WHERE ReplyID=" & vintTopicID
 
-        strConnect = ""
         ' The Jet 4.0 OLE DB provider exists only for 32-bit processes, so the program has to run
         ' as x86.
         strConnect = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & pstrDir & "/Reply.MDB;Jet OLEDB:Database Password=" & pstrReplyPword
@@ -48,10 +47,10 @@ Partial Public Class frmMain
         rdReply = cmdReply.ExecuteReader()
 
 
-        intA = 0
+        intRowCount = 0
 
-        ' Slot 0 is never filled. Rows go in from slot 1, so intA ends equal to the row count and
-        ' every loop runs 1 To intA.
+        ' Slot 0 is never filled. Rows go in from slot 1, so intRowCount ends equal to the row count and
+        ' every loop runs 1 To intRowCount.
         Dim astrReplyID(50) As String
         Dim astrReplyText(50) As String
         Dim astrReplyCategory(50) As String
@@ -65,47 +64,47 @@ Partial Public Class frmMain
         Dim astrReplyAnimation(50) As String
 
         While rdReply.Read
-            intA = intA + 1
+            intRowCount = intRowCount + 1
             ' A topic with more rows than the arrays hold makes them grow.
-            If intA > UBound(astrReplyID) Then
-                ReDim Preserve astrReplyID(intA), astrReplyText(intA), astrReplyCategory(intA), ablnReplyRude(intA),
-                    aintReplyYesID(intA), aintReplyNoID(intA), aintReplyWhyID(intA), aintReplyDoubtID(intA),
-                    aintReplyElaborateID(intA), aintReplyWordSeekID(intA), astrReplyAnimation(intA)
+            If intRowCount > UBound(astrReplyID) Then
+                ReDim Preserve astrReplyID(intRowCount), astrReplyText(intRowCount), astrReplyCategory(intRowCount), ablnReplyRude(intRowCount),
+                    aintReplyYesID(intRowCount), aintReplyNoID(intRowCount), aintReplyWhyID(intRowCount), aintReplyDoubtID(intRowCount),
+                    aintReplyElaborateID(intRowCount), aintReplyWordSeekID(intRowCount), astrReplyAnimation(intRowCount)
             End If
 
-            astrReplyID(intA) = rdReply("ReplyID")
-            astrReplyText(intA) = rdReply("ReplyText")
-            astrReplyCategory(intA) = rdReply("Category")
-            ablnReplyRude(intA) = rdReply("CondRude")
-            aintReplyYesID(intA) = rdReply("CondYesID")
-            aintReplyNoID(intA) = rdReply("CondNoID")
-            aintReplyWhyID(intA) = rdReply("CondWhyID")
-            aintReplyDoubtID(intA) = rdReply("CondDoubtID")
-            aintReplyElaborateID(intA) = rdReply("CondElaborateID")
-            aintReplyWordSeekID(intA) = rdReply("CondWordSeekID")
-            astrReplyAnimation(intA) = rdReply("Animation")
+            astrReplyID(intRowCount) = rdReply("ReplyID")
+            astrReplyText(intRowCount) = rdReply("ReplyText")
+            astrReplyCategory(intRowCount) = rdReply("Category")
+            ablnReplyRude(intRowCount) = rdReply("CondRude")
+            aintReplyYesID(intRowCount) = rdReply("CondYesID")
+            aintReplyNoID(intRowCount) = rdReply("CondNoID")
+            aintReplyWhyID(intRowCount) = rdReply("CondWhyID")
+            aintReplyDoubtID(intRowCount) = rdReply("CondDoubtID")
+            aintReplyElaborateID(intRowCount) = rdReply("CondElaborateID")
+            aintReplyWordSeekID(intRowCount) = rdReply("CondWordSeekID")
+            astrReplyAnimation(intRowCount) = rdReply("Animation")
 
         End While
         rdReply.Close()
         ConReply.Close()
         ' A topic ID with no rows adds nothing to the reply.
-        If intA = 0 Then Exit Sub
+        If intRowCount = 0 Then Exit Sub
 
-        Dim strReplyID(intA) As String
-        Dim strReplyText(intA) As String
-        Dim strReplyCategory(intA) As String
-        Dim blnReplyRude(intA) As Boolean
-        Dim intReplyYesID(intA) As Integer
-        Dim intReplyNoID(intA) As Integer
-        Dim intReplyWhyID(intA) As Integer
-        Dim intReplyDoubtID(intA) As Integer
-        Dim intReplyElaborateID(intA) As Integer
-        Dim intReplyWordSeekID(intA) As Integer
+        Dim strReplyID(intRowCount) As String
+        Dim strReplyText(intRowCount) As String
+        Dim strReplyCategory(intRowCount) As String
+        Dim blnReplyRude(intRowCount) As Boolean
+        Dim intReplyYesID(intRowCount) As Integer
+        Dim intReplyNoID(intRowCount) As Integer
+        Dim intReplyWhyID(intRowCount) As Integer
+        Dim intReplyDoubtID(intRowCount) As Integer
+        Dim intReplyElaborateID(intRowCount) As Integer
+        Dim intReplyWordSeekID(intRowCount) As Integer
 
         Dim blnFoundTopicMatch As Boolean
         Dim intCount As Integer
 
-        Dim intB As Integer
+        Dim intRow As Integer
 
         blnFoundTopicMatch = False
         intCount = 0
@@ -118,18 +117,18 @@ Partial Public Class frmMain
             Case radStandard.Checked
                 'search for those with the code #1
                 blnFoundTopicMatch = True
-                For intB = 1 To intA
-                    If astrReplyCategory(intB) = 1 Then
+                For intRow = 1 To intRowCount
+                    If astrReplyCategory(intRow) = 1 Then
                         intCount = intCount + 1
-                        strReplyID(intCount) = astrReplyID(intB)
-                        strReplyText(intCount) = astrReplyText(intB)
-                        strReplyCategory(intCount) = astrReplyCategory(intB)
-                        blnReplyRude(intCount) = ablnReplyRude(intB)
-                        intReplyYesID(intCount) = aintReplyYesID(intB)
-                        intReplyNoID(intCount) = aintReplyNoID(intB)
-                        intReplyWhyID(intCount) = aintReplyWhyID(intB)
-                        intReplyDoubtID(intCount) = aintReplyDoubtID(intB)
-                        intReplyElaborateID(intCount) = aintReplyElaborateID(intB)
+                        strReplyID(intCount) = astrReplyID(intRow)
+                        strReplyText(intCount) = astrReplyText(intRow)
+                        strReplyCategory(intCount) = astrReplyCategory(intRow)
+                        blnReplyRude(intCount) = ablnReplyRude(intRow)
+                        intReplyYesID(intCount) = aintReplyYesID(intRow)
+                        intReplyNoID(intCount) = aintReplyNoID(intRow)
+                        intReplyWhyID(intCount) = aintReplyWhyID(intRow)
+                        intReplyDoubtID(intCount) = aintReplyDoubtID(intRow)
+                        intReplyElaborateID(intCount) = aintReplyElaborateID(intRow)
                     End If
                 Next
                 ' A mode with no rows of its category falls back to the generic branch, which
@@ -139,18 +138,18 @@ Partial Public Class frmMain
                 End If
             Case radRude.Checked
                 blnFoundTopicMatch = True
-                For intB = 1 To intA
-                    If astrReplyCategory(intB) = 2 Then
+                For intRow = 1 To intRowCount
+                    If astrReplyCategory(intRow) = 2 Then
                         intCount = intCount + 1
-                        strReplyID(intCount) = astrReplyID(intB)
-                        strReplyText(intCount) = astrReplyText(intB)
-                        strReplyCategory(intCount) = astrReplyCategory(intB)
-                        blnReplyRude(intCount) = ablnReplyRude(intB)
-                        intReplyYesID(intCount) = aintReplyYesID(intB)
-                        intReplyNoID(intCount) = aintReplyNoID(intB)
-                        intReplyWhyID(intCount) = aintReplyWhyID(intB)
-                        intReplyDoubtID(intCount) = aintReplyDoubtID(intB)
-                        intReplyElaborateID(intCount) = aintReplyElaborateID(intB)
+                        strReplyID(intCount) = astrReplyID(intRow)
+                        strReplyText(intCount) = astrReplyText(intRow)
+                        strReplyCategory(intCount) = astrReplyCategory(intRow)
+                        blnReplyRude(intCount) = ablnReplyRude(intRow)
+                        intReplyYesID(intCount) = aintReplyYesID(intRow)
+                        intReplyNoID(intCount) = aintReplyNoID(intRow)
+                        intReplyWhyID(intCount) = aintReplyWhyID(intRow)
+                        intReplyDoubtID(intCount) = aintReplyDoubtID(intRow)
+                        intReplyElaborateID(intCount) = aintReplyElaborateID(intRow)
                     End If
                 Next
                 If intCount = 0 Then
@@ -158,19 +157,19 @@ Partial Public Class frmMain
                 End If
             Case radHumour.Checked
                 blnFoundTopicMatch = True
-                For intB = 1 To intA
+                For intRow = 1 To intRowCount
                     'search for those with the code #3
-                    If astrReplyCategory(intB) = 3 Then
+                    If astrReplyCategory(intRow) = 3 Then
                         intCount = intCount + 1
-                        strReplyID(intCount) = astrReplyID(intB)
-                        strReplyText(intCount) = astrReplyText(intB)
-                        strReplyCategory(intCount) = astrReplyCategory(intB)
-                        blnReplyRude(intCount) = ablnReplyRude(intB)
-                        intReplyYesID(intCount) = aintReplyYesID(intB)
-                        intReplyNoID(intCount) = aintReplyNoID(intB)
-                        intReplyWhyID(intCount) = aintReplyWhyID(intB)
-                        intReplyDoubtID(intCount) = aintReplyDoubtID(intB)
-                        intReplyElaborateID(intCount) = aintReplyElaborateID(intB)
+                        strReplyID(intCount) = astrReplyID(intRow)
+                        strReplyText(intCount) = astrReplyText(intRow)
+                        strReplyCategory(intCount) = astrReplyCategory(intRow)
+                        blnReplyRude(intCount) = ablnReplyRude(intRow)
+                        intReplyYesID(intCount) = aintReplyYesID(intRow)
+                        intReplyNoID(intCount) = aintReplyNoID(intRow)
+                        intReplyWhyID(intCount) = aintReplyWhyID(intRow)
+                        intReplyDoubtID(intCount) = aintReplyDoubtID(intRow)
+                        intReplyElaborateID(intCount) = aintReplyElaborateID(intRow)
                     End If
                 Next
                 If intCount = 0 Then
@@ -178,19 +177,19 @@ Partial Public Class frmMain
                 End If
             Case radWisdom.Checked
                 blnFoundTopicMatch = True
-                For intB = 1 To intA
+                For intRow = 1 To intRowCount
                     'search for those with the code #4
-                    If astrReplyCategory(intB) = 4 Then
+                    If astrReplyCategory(intRow) = 4 Then
                         intCount = intCount + 1
-                        strReplyID(intCount) = astrReplyID(intB)
-                        strReplyText(intCount) = astrReplyText(intB)
-                        strReplyCategory(intCount) = astrReplyCategory(intB)
-                        blnReplyRude(intCount) = ablnReplyRude(intB)
-                        intReplyYesID(intCount) = aintReplyYesID(intB)
-                        intReplyNoID(intCount) = aintReplyNoID(intB)
-                        intReplyWhyID(intCount) = aintReplyWhyID(intB)
-                        intReplyDoubtID(intCount) = aintReplyDoubtID(intB)
-                        intReplyElaborateID(intCount) = aintReplyElaborateID(intB)
+                        strReplyID(intCount) = astrReplyID(intRow)
+                        strReplyText(intCount) = astrReplyText(intRow)
+                        strReplyCategory(intCount) = astrReplyCategory(intRow)
+                        blnReplyRude(intCount) = ablnReplyRude(intRow)
+                        intReplyYesID(intCount) = aintReplyYesID(intRow)
+                        intReplyNoID(intCount) = aintReplyNoID(intRow)
+                        intReplyWhyID(intCount) = aintReplyWhyID(intRow)
+                        intReplyDoubtID(intCount) = aintReplyDoubtID(intRow)
+                        intReplyElaborateID(intCount) = aintReplyElaborateID(intRow)
                     End If
                 Next
                 If intCount = 0 Then
@@ -207,16 +206,16 @@ Partial Public Class frmMain
                 'There are more than 1 reply with the same category or no category
                 Dim oRandomGenerator As clsRandomGenerator
                 Dim intRandomNumber As Integer
-                Dim blnLookingYes As Boolean
+                Dim blnAnyRude As Boolean
 
-                blnLookingYes = False
+                blnAnyRude = False
                 ' Unused slots past intCount stay False, so only loaded rows can make this true.
                 ' When any filtered reply has CondRude set, the loop below redraws until it lands
                 ' on one. Replies without the flag in this set are then never chosen.
-                blnLookingYes = blnReplyRude.Contains(True)
+                blnAnyRude = blnReplyRude.Contains(True)
 
                 oRandomGenerator = New clsRandomGenerator
-                If blnLookingYes Then
+                If blnAnyRude Then
                     Do
                         ' Slot numbers start at 1 to match the fill order above.
                         oRandomGenerator.GenerateValue(1, intCount + 1)
@@ -294,25 +293,25 @@ Partial Public Class frmMain
         Else
             'No category! - this are the generic reply
 
-            If intA > 1 Then
+            If intRowCount > 1 Then
                 'There are more than 1 reply with the same category or no category
                 Dim oRandomGenerator As clsRandomGenerator
                 Dim intRandomNumber As Integer
-                Dim blnLookingYes As Boolean
+                Dim blnAnyRude As Boolean
 
-                blnLookingYes = False
+                blnAnyRude = False
                 ' Same rule over every loaded row. While any row of the topic is flagged CondRude,
                 ' only flagged rows can be picked.
-                blnLookingYes = ablnReplyRude.Contains(True)
+                blnAnyRude = ablnReplyRude.Contains(True)
 
                 oRandomGenerator = New clsRandomGenerator
-                If blnLookingYes Then
+                If blnAnyRude Then
                     Do
-                        oRandomGenerator.GenerateValue(1, intA + 1)
+                        oRandomGenerator.GenerateValue(1, intRowCount + 1)
                         intRandomNumber = oRandomGenerator.RandomValue
                     Loop Until ablnReplyRude(intRandomNumber) = True
                 Else
-                    oRandomGenerator.GenerateValue(1, intA + 1)
+                    oRandomGenerator.GenerateValue(1, intRowCount + 1)
                     intRandomNumber = oRandomGenerator.RandomValue
                 End If
 
@@ -717,30 +716,30 @@ Partial Public Class frmMain
     ''' so the value itself may contain "=".
     ''' </summary>
     Sub AssignLogic(ByVal vstrProcess As String)
-        Dim intStr2Begin As Integer
+        Dim intEqualPos As Integer
         Dim strVariableToAssign As String
         Dim strAssignValue As String
         Dim strTopic As String
-        Dim intTest As Integer
+        Dim intTopicPos As Integer
 
 
         'Check that it contains "="
-        intStr2Begin = vstrProcess.IndexOf("="c)
-        If intStr2Begin = -1 Then
+        intEqualPos = vstrProcess.IndexOf("="c)
+        If intEqualPos = -1 Then
             clsGlassBox.ShowMessage("Error, the logic should be in format of xxxx=string" &
                         "Could not further process",
                         "Error detected", MessageBoxIcon.Error, MessageBoxButtons.OK, MessageBoxDefaultButton.Button1)
             Exit Sub
         End If
         ' IndexOf is 0-based while Mid is 1-based, so adding 1 gives Mid's position of "=".
-        ' Example "SetUserJob=teacher": IndexOf gives 10 and intStr2Begin becomes 11. The name is
+        ' Example "SetUserJob=teacher": IndexOf gives 10 and intEqualPos becomes 11. The name is
         ' Mid(s, 1, 10) = "SetUserJob" and the value is Mid(s, 12) = "teacher".
-        intStr2Begin = intStr2Begin + 1
+        intEqualPos = intEqualPos + 1
 
-        strVariableToAssign = Mid(vstrProcess, 1, intStr2Begin - 1)
+        strVariableToAssign = Mid(vstrProcess, 1, intEqualPos - 1)
 
         'check if this consist nest TopicExtract
-        strAssignValue = Mid(vstrProcess, intStr2Begin + 1)
+        strAssignValue = Mid(vstrProcess, intEqualPos + 1)
 
         If strAssignValue = "{TopicExtract}" Then
             If mstrTopicExtract <> "X" Then
@@ -749,8 +748,8 @@ Partial Public Class frmMain
                 'Topic extract: Robby I hate :smile: rabbit{Topic Extract}
                 'topic extract = rabbit; assign userblah{Topic Extract}
                 'so, strTopic = :smile: rabbit
-                intTest = mstrFilterInput.LastIndexOf(mstrTopicExtract)
-                If intTest = -1 Then
+                intTopicPos = mstrFilterInput.LastIndexOf(mstrTopicExtract)
+                If intTopicPos = -1 Then
                     'strAssignValue stays {TopicExtract} hence mstr topic extract = X
                     mstrTopicExtract = "X"
                 Else
@@ -886,7 +885,7 @@ Partial Public Class frmMain
 
                 ' ask for more info if no present topic found.
                 mstrReply = mstrReply & "Can you elaborate on that?"
-                DisplayTalk(mstrReply, "RaiseTopic")
+                DISPLAYTALK(mstrReply, "RaiseTopic")
 
                 mstrUserTopic = "X"
             Else
@@ -918,14 +917,14 @@ Partial Public Class frmMain
                 ' The lead-in is used only when the topic was not in the topic list. Otherwise the
                 ' reply is shown as CHECKWORD left it.
                 If mblnReply5NotFound Then
-                    DisplayTalk(strTemp & mstrReply, "RaiseTopic[NotInTopicList]")
+                    DISPLAYTALK(strTemp & mstrReply, "RaiseTopic[NotInTopicList]")
                 Else
                     ' With a held-back reply, nothing is displayed here. The tag goes to
                     ' mstrDisplayAllType and the held-back text is put before the new reply in
                     ' mstrReply.
                     If mintTempReplyID = 0 Then
                         'assign only the newer
-                        DisplayTalk(mstrReply, "RaiseTopic[" & mintReplyID & "]")
+                        DISPLAYTALK(mstrReply, "RaiseTopic[" & mintReplyID & "]")
                     Else
                         'assign both
                         mstrDisplayAllType &= "RaiseTopic[" & mintTempReplyID & "+" & mintReplyID & "]"
@@ -941,7 +940,7 @@ Partial Public Class frmMain
         Else
             ' SearchTopic appends to mstrReply, which is not cleared here first.
             SearchTopic(0)
-            DisplayTalk(mstrReply, "RaiseTopic[0]")
+            DISPLAYTALK(mstrReply, "RaiseTopic[0]")
 
         End If
     End Sub

@@ -2,7 +2,7 @@
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 
-    Private mstrCompName As String = "Robby"                            'Company Name
+    Private mstrCompName As String = "Robby"                            'Bot Name
     Private mstrCreatorName As String = "A.Smith"                       'Creator Name
     Private mstrBotmasterName As String = "A.Smith"                     'Botmaster Name
     Private mstrEmail As String = "mail@botmaker.example"               'Email
