@@ -39,7 +39,7 @@ Public Class frmReplyCreate
     'vintType: 1=View All replys
     '          2=View selected reply
     '          3=View all attributes
-    Dim mstrSQL As String = ""
+    Dim strSQL As String = ""
     Dim dstData As New DataSet()
     Dim dtaTable As DataTable
     Dim drsRow As DataRow
@@ -51,23 +51,23 @@ Public Class frmReplyCreate
     Select Case vintType
       Case 1  'Select all record replys
         ' The highest ReplyID is listed first.
-        mstrSQL = "SELECT * FROM tblReply ORDER BY ReplyID DESC"
+        strSQL = "SELECT * FROM tblReply ORDER BY ReplyID DESC"
         strConnString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & pstrDir & "Learn.MDB"
       Case 2  'Select Selected record 
         ' One ReplyID can hold several replies, because adding to an existing ID inserts another
         ' row under it. The row is therefore picked by both ID and reply text, and the text is
         ' passed as a parameter.
-        mstrSQL = "SELECT * FROM tblReply WHERE ReplyID=" & CInt(txtReplyID.Text)
-        mstrSQL &= " AND ReplyText LIKE ?"
+        strSQL = "SELECT * FROM tblReply WHERE ReplyID=" & CInt(txtReplyID.Text)
+        strSQL &= " AND ReplyText LIKE ?"
         strConnString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & pstrDir & "Learn.MDB"
       Case 3  'Select dynamic information for look up
-        mstrSQL = "SELECT * FROM tblZBotInfo ORDER BY Attribute ASC"
+        strSQL = "SELECT * FROM tblZBotInfo ORDER BY Attribute ASC"
         strConnString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & pstrDir & "Resource.MDB"
     End Select
 
 
     dbCon = New OleDbConnection(strConnString)
-    objCmd = New OleDbCommand(mstrSQL, dbCon)
+    objCmd = New OleDbCommand(strSQL, dbCon)
     objCmd.CommandTimeout = 10 'upon 10 seconds error
     If vintType = 2 Then
       objCmd.Parameters.AddWithValue("?", txtReply.Text)
@@ -142,7 +142,7 @@ Public Class frmReplyCreate
     Dim dstData As DataSet = New DataSet()
     Dim drsNewRow As DataRow
     Dim dtaTable As DataTable
-    Dim mstrSQL As String = ""
+    Dim strSQL As String = ""
     Dim intNewReplyID As Integer = 0
     Dim intNewCategory As Integer = 1
     Dim dbCon As OleDbConnection
@@ -161,21 +161,21 @@ Public Class frmReplyCreate
         intNewReplyID += 1
         ' Only the schema for NewRow and the INSERT that the command builder derives from this
         ' SELECT are needed, but Fill still loads every row of tblReply.
-        mstrSQL = "SELECT * FROM tblReply"
+        strSQL = "SELECT * FROM tblReply"
 
       Case "ADDEXISTING"
-        mstrSQL = "SELECT * FROM tblReply"
+        strSQL = "SELECT * FROM tblReply"
 
       Case "EDITSELECTED"
         ' The row is located by the ID and text from before the edit, taken from the temp fields.
         ' Several rows can share one ReplyID, and txtReply already holds the changed text.
-        mstrSQL = "SELECT * FROM tblReply Where ReplyID=" & mintTempReplyID
-        mstrSQL &= " AND ReplyText LIKE ?"
+        strSQL = "SELECT * FROM tblReply Where ReplyID=" & mintTempReplyID
+        strSQL &= " AND ReplyText LIKE ?"
 
     End Select
 
     dbCon = New OleDbConnection(strDBASE)
-    dstAdapt = New OleDbDataAdapter(mstrSQL, dbCon)
+    dstAdapt = New OleDbDataAdapter(strSQL, dbCon)
     If mstrMode = "EDITSELECTED" Then
       dstAdapt.SelectCommand.Parameters.AddWithValue("?", mstrTempReplyText)
     End If
@@ -437,37 +437,37 @@ Public Class frmReplyCreate
   ''' Returns all messages joined, one per line. An empty string means every field passed.
   ''' </summary>
   Private Function fnValidate()
-    Dim mstrErrMsg As String = ""
+    Dim strErrMsg As String = ""
 
     With Me
       If .txtReply.Text = "" Then
-        mstrErrMsg &= "The reply text is empty! Please enter something!" & vbCrLf
+        strErrMsg &= "The reply text is empty! Please enter something!" & vbCrLf
       End If
       If Not IsNumeric(.txtCondRude.Text) Then
-        mstrErrMsg &= "Condition Rude must be in numeric number (normally <10)" & vbCrLf
+        strErrMsg &= "Condition Rude must be in numeric number (normally <10)" & vbCrLf
       End If
       If Not IsNumeric(.txtCondYes.Text) Then
-        mstrErrMsg &= "Condition Yes ID must be in numeric number (One of the replyID)" & vbCrLf
+        strErrMsg &= "Condition Yes ID must be in numeric number (One of the replyID)" & vbCrLf
       End If
       If Not IsNumeric(.txtCondNo.Text) Then
-        mstrErrMsg &= "Condition No ID must be in numeric number (One of the replyID)" & vbCrLf
+        strErrMsg &= "Condition No ID must be in numeric number (One of the replyID)" & vbCrLf
       End If
       If Not IsNumeric(.txtCondWhy.Text) Then
-        mstrErrMsg &= "Condition Why ID must be in numeric number (One of the replyID)" & vbCrLf
+        strErrMsg &= "Condition Why ID must be in numeric number (One of the replyID)" & vbCrLf
       End If
       If Not IsNumeric(.txtCondDoubt.Text) Then
-        mstrErrMsg &= "Condition Doubt ID must be in numeric number (One of the replyID)" & vbCrLf
+        strErrMsg &= "Condition Doubt ID must be in numeric number (One of the replyID)" & vbCrLf
       End If
       If Not IsNumeric(.txtCondElaborate.Text) Then
-        mstrErrMsg &= "Condition Elaborate ID must be in numeric number (One of the replyID)" & vbCrLf
+        strErrMsg &= "Condition Elaborate ID must be in numeric number (One of the replyID)" & vbCrLf
       End If
     End With
 
-    If mstrErrMsg <> "" Then
-      Call clsGlassBox.ShowMessage(mstrErrMsg, "Could not update into 'Reply' database", MessageBoxIcon.Stop, MessageBoxButtons.OK, MessageBoxDefaultButton.Button1)      'Display invalid message
+    If strErrMsg <> "" Then
+      Call clsGlassBox.ShowMessage(strErrMsg, "Could not update into 'Reply' database", MessageBoxIcon.Stop, MessageBoxButtons.OK, MessageBoxDefaultButton.Button1)      'Display invalid message
     End If
 
-    Return mstrErrMsg
+    Return strErrMsg
   End Function
 
   Private Sub btnEdit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEdit.Click
@@ -496,7 +496,7 @@ Public Class frmReplyCreate
   ''' This is wired to Click, not SelectedIndexChanged, so clicking the same item again appends it
   ''' again.
   ''' </summary>
-  Private Sub lstAttributes_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lstAttributes.Click
+  Private Sub lstAttributes_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lstAttributes.Click
 
     txtReply.Focus()
     ' The list shows AttributeText, but the token appended to the reply is the matching Attribute

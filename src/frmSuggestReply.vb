@@ -8,26 +8,26 @@ Public Class frmSuggestReply
     ''' Both labels are filled before the modal call because the email body is built from them when
     ''' OK is clicked.
     ''' </summary>
-    Public Overloads Sub ShowDialog(ByVal vstrUserInput As String, ByVal vstrFilterIput As String)
+    Public Overloads Sub ShowDialog(ByVal vstrUserInput As String, ByVal vstrFilterInput As String)
         lblInput.Text = vstrUserInput
         ' This label is hidden, but its text still goes into the email body.
-        lblProcessedInput.Text = vstrFilterIput
+        lblProcessedInput.Text = vstrFilterInput
         Me.ShowDialog()
     End Sub
 
     Private Sub frmSuggestReply_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim pobjStreamReader As StreamReader
-        Dim pstrEmail As String = ""
+        Dim objStreamReader As StreamReader
+        Dim strEmail As String = ""
 
         Try
-            pobjStreamReader = New StreamReader(pstrDir & "Email.txt")
-            pstrEmail = pobjStreamReader.ReadLine
+            objStreamReader = New StreamReader(pstrDir & "Email.txt")
+            strEmail = objStreamReader.ReadLine
             ' ReadLine gives Nothing on an empty file, and the VB Trim turns that into "", which
             ' also leaves the box empty.
-            pstrEmail = Trim(pstrEmail)
+            strEmail = Trim(strEmail)
 
-            pobjStreamReader.Close()
-            pobjStreamReader.Dispose()
+            objStreamReader.Close()
+            objStreamReader.Dispose()
 
         Catch ex As FileNotFoundException
             End
@@ -35,25 +35,25 @@ Public Class frmSuggestReply
 
         ' "X" is the marker EMAILRESET writes when the user chose not to be remembered, so it
         ' means no saved address and the box stays empty.
-        If pstrEmail <> "X" Then
-            txtEmail.Text = pstrEmail
+        If strEmail <> "X" Then
+            txtEmail.Text = strEmail
         End If
     End Sub
 
     Public Sub EMAILRESET(ByVal vstrEmail As String)
-        Dim pstrFilename As String = pstrDir & "Email.txt"
+        Dim strFilename As String = pstrDir & "Email.txt"
 
         Try
-            Dim pobjStreamWriter As StreamWriter
+            Dim objStreamWriter As StreamWriter
             ' CreateText overwrites the file, so only the latest address or "X" is kept, and Load
             ' reads back just the first line.
-            pobjStreamWriter = File.CreateText(pstrFilename)
+            objStreamWriter = File.CreateText(strFilename)
 
-            pobjStreamWriter.WriteLine(vstrEmail)
-            pobjStreamWriter.Close()
+            objStreamWriter.WriteLine(vstrEmail)
+            objStreamWriter.Close()
 
         Catch ex As Exception
-            Windows.Forms.MessageBox.Show(ex.Message, pstrFilename, Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Information)
+            Windows.Forms.MessageBox.Show(ex.Message, strFilename, Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Information)
         End Try
     End Sub
 
@@ -86,30 +86,30 @@ Public Class frmSuggestReply
             Exit Sub
         End If
 
-        Dim pstrEmailAddress As String = "feedback@replysuggest.example"
-        Dim pstrSubject As String = "My suggested reply/replies"
-        Dim pstrBody As String
+        Dim strEmailAddress As String = "feedback@replysuggest.example"
+        Dim strSubject As String = "My suggested reply/replies"
+        Dim strBody As String
 
-        pstrBody = "Original User Input:" & lblInput.Text & vbCrLf
-        pstrBody &= "Processed Input:" & lblProcessedInput.Text & vbCrLf
-        pstrBody &= "My suggested reply/replies:" & vbCrLf
-        pstrBody &= "************************" & vbCrLf
+        strBody = "Original User Input:" & lblInput.Text & vbCrLf
+        strBody &= "Processed Input:" & lblProcessedInput.Text & vbCrLf
+        strBody &= "My suggested reply/replies:" & vbCrLf
+        strBody &= "************************" & vbCrLf
 
         ' Reply 1 is always written, even when empty, so with only reply 3 filled the body reads
         ' "(1)" then "(3)...". Replies 2 to 4 are written only when non-empty and keep their box
         ' numbers.
-        pstrBody &= "(1)" & txtReply1.Text & vbCrLf
+        strBody &= "(1)" & txtReply1.Text & vbCrLf
         If txtReply2.Text <> "" Then
-            pstrBody &= "(2)" & txtReply2.Text & vbCrLf
+            strBody &= "(2)" & txtReply2.Text & vbCrLf
         End If
         If txtReply3.Text <> "" Then
-            pstrBody &= "(3)" & txtReply3.Text & vbCrLf
+            strBody &= "(3)" & txtReply3.Text & vbCrLf
         End If
         If txtReply4.Text <> "" Then
-            pstrBody &= "(4)" & txtReply4.Text & vbCrLf
+            strBody &= "(4)" & txtReply4.Text & vbCrLf
         End If
 
-        clsEmail.SendMail(txtEmail.Text, pstrEmailAddress, pstrSubject, pstrBody, "", "")
+        clsEmail.SendMail(txtEmail.Text, strEmailAddress, strSubject, strBody, "", "")
 
         ' The address is stored and the form closed only on success, so a failed send keeps the
         ' typed text on screen.
@@ -117,25 +117,25 @@ Public Class frmSuggestReply
 
             If clsGlassBox.ShowMessage("Error sending using email." & vbCrLf & _
                           "Would you allow me to save the required info/files to your selected folder, so that you can send the email manually?", "Error Sending, your decision required", MessageBoxIcon.Error, MessageBoxButtons.YesNo, MessageBoxDefaultButton.Button1) = Windows.Forms.DialogResult.Yes Then
-                Dim pobjFolderBrowserDialog As New FolderBrowserDialog
+                Dim objFolderBrowserDialog As New FolderBrowserDialog
 
-                pobjFolderBrowserDialog.SelectedPath = "C:\"
-                If pobjFolderBrowserDialog.ShowDialog = Windows.Forms.DialogResult.OK Then
+                objFolderBrowserDialog.SelectedPath = "C:\"
+                If objFolderBrowserDialog.ShowDialog = Windows.Forms.DialogResult.OK Then
 
-                    Dim pstrFolder As String = pobjFolderBrowserDialog.SelectedPath
-                    Dim pstrFilename As String = Path.Combine(pstrFolder, "SuggestReply.txt")
+                    Dim strFolder As String = objFolderBrowserDialog.SelectedPath
+                    Dim strFilename As String = Path.Combine(strFolder, "SuggestReply.txt")
                     Try
-                        Dim pobjStreamWriter As StreamWriter
-                        pobjStreamWriter = File.CreateText(pstrFilename)
+                        Dim objStreamWriter As StreamWriter
+                        objStreamWriter = File.CreateText(strFilename)
 
                         ' The saved file holds the same body that would have been emailed.
-                        pobjStreamWriter.WriteLine(pstrBody)
-                        pobjStreamWriter.Close()
-                        clsGlassBox.ShowMessage("A filename SuggestReply.txt has been saved in the folder " & pstrFolder & "." & vbCrLf & _
+                        objStreamWriter.WriteLine(strBody)
+                        objStreamWriter.Close()
+                        clsGlassBox.ShowMessage("A filename SuggestReply.txt has been saved in the folder " & strFolder & "." & vbCrLf & _
                                     "You need to manually send the attached file via your default Email program to us. Sorry for the inconvenience caused.", _
                                     "Filename SuggestReply.txt Saved", MessageBoxIcon.Information, MessageBoxButtons.OK, MessageBoxDefaultButton.Button1)
                     Catch ex As Exception
-                        Windows.Forms.MessageBox.Show(ex.Message, pstrFilename, Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Information)
+                        Windows.Forms.MessageBox.Show(ex.Message, strFilename, Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Information)
 
                     End Try
                 Else

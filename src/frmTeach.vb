@@ -14,9 +14,9 @@ Public Class frmTeach
     ''' Fills both text boxes before showing the form modally, so they are set when Load runs. The
     ''' call returns only when the dialog closes.
     ''' </summary>
-    Public Overloads Sub ShowDialog(ByVal vstrUserInput As String, ByVal vstrFilterIput As String)
+    Public Overloads Sub ShowDialog(ByVal vstrUserInput As String, ByVal vstrFilterInput As String)
         txtUserInput.Text = vstrUserInput
-        txtFilterInput.Text = vstrFilterIput
+        txtFilterInput.Text = vstrFilterInput
         MyBase.ShowDialog()
 
     End Sub
@@ -33,7 +33,7 @@ Public Class frmTeach
 
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
         Dim lobjData As DataSet
-        Dim lobjCol As DataTable
+        Dim lobjTable As DataTable
         Dim lstrConstring As String
         Dim lblnUpdate As Boolean = False
         Dim lstrError As String
@@ -54,7 +54,7 @@ Public Class frmTeach
         End If
 
         'Is this existing word? Update instead of replace?
-        lstrError = fnValidate2()
+        lstrError = fnValidateExisting()
         ' The message is non-empty only when a row with this Word exists. Yes switches to updating
         ' that row. No leaves lblnUpdate False, so the insert path adds another row with the same
         ' Word.
@@ -89,9 +89,9 @@ Public Class frmTeach
             ' Fill loads every tblSentence row; the table's schema is what NewRow needs to build a
             ' row with these columns.
             lobjDataAdaptor.Fill(lobjData, "tblData")
-            lobjCol = lobjData.Tables(0)
+            lobjTable = lobjData.Tables(0)
 
-            lrowData = lobjCol.NewRow
+            lrowData = lobjTable.NewRow
             lrowData("Word") = txtFilterInput.Text
             ' txtReplyID is read-only and filled only from pintReplyID, so it holds the selected
             ' numeric ID.
@@ -99,11 +99,11 @@ Public Class frmTeach
             lrowData("ReplyExtend") = txtWordExtend.Text
             lrowData("Rude") = chkRude.Checked
             lrowData("OriginalInput") = txtUserInput.Text
-            lobjCol.Rows.Add(lrowData)
+            lobjTable.Rows.Add(lrowData)
 
 
             ' Update sends only the added row, because the filled rows are unchanged.
-            lobjDataAdaptor.Update(lobjCol)
+            lobjDataAdaptor.Update(lobjTable)
             clsGlassBox.ShowMessage("NEW sentence '" & txtFilterInput.Text & "'" & vbNewLine & _
                         " has been updated into the Learning database.", "I have learned something!", MessageBoxIcon.Information, _
                         MessageBoxButtons.OK, MessageBoxDefaultButton.Button1)
@@ -132,17 +132,17 @@ Public Class frmTeach
             lobjConnection.Open()
 
             lobjDataAdaptor.Fill(lobjData, "tblData")
-            lobjCol = lobjData.Tables(0)
+            lobjTable = lobjData.Tables(0)
 
-            ' This path runs only after fnValidate2 found a matching row. Only the first match is
+            ' This path runs only after fnValidateExisting found a matching row. Only the first match is
             ' changed, and Word itself is left as is.
-            lobjCol.Rows(0)("ReplyID") = txtReplyID.Text
-            lobjCol.Rows(0)("ReplyExtend") = txtWordExtend.Text
-            lobjCol.Rows(0)("Rude") = chkRude.Checked
-            lobjCol.Rows(0)("OriginalInput") = txtUserInput.Text
+            lobjTable.Rows(0)("ReplyID") = txtReplyID.Text
+            lobjTable.Rows(0)("ReplyExtend") = txtWordExtend.Text
+            lobjTable.Rows(0)("Rude") = chkRude.Checked
+            lobjTable.Rows(0)("OriginalInput") = txtUserInput.Text
 
             ' Update sends only rows whose state changed, here the single edited row.
-            lobjDataAdaptor.Update(lobjCol)
+            lobjDataAdaptor.Update(lobjTable)
             clsGlassBox.ShowMessage("EXISTING sentence '" & txtFilterInput.Text & "'" & vbNewLine & _
                         " has been updated into the Learning database.", "I have learned something!", MessageBoxIcon.Information, _
                         MessageBoxButtons.OK, MessageBoxDefaultButton.Button1)
@@ -163,7 +163,7 @@ Public Class frmTeach
     Private Function fnValidate()
 
         Dim lobjData As DataSet
-        Dim lobjCol As DataTable
+        Dim lobjTable As DataTable
         Dim lstrConstring As String
         Dim lstrError As String = ""
         Dim lstrSQL As String
@@ -191,7 +191,6 @@ Public Class frmTeach
         'Check if item already exists
         lobjData = New DataSet
         lstrConstring = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & pstrDir & "Learn.MDB"
-        lstrSQL = ""
         lstrSQL = "SELECT * FROM tblSentence WHERE Word LIKE ?"
         lobjConnection = New OleDb.OleDbConnection(lstrConstring)
         lobjDataAdaptor = New OleDb.OleDbDataAdapter(lstrSQL, lobjConnection)
@@ -202,7 +201,7 @@ Public Class frmTeach
         lobjConnection.Open()
 
         lobjDataAdaptor.Fill(lobjData, "tblData")
-        lobjCol = lobjData.Tables(0)
+        lobjTable = lobjData.Tables(0)
 
         lobjConnection.Close()
         lobjDataAdaptor.Dispose()
@@ -216,10 +215,10 @@ Public Class frmTeach
     ''' Returns a non-empty message only when Word already exists. The caller shows it as a Yes/No
     ''' question to choose update over insert.
     ''' </summary>
-    Private Function fnValidate2()
+    Private Function fnValidateExisting()
 
         Dim lobjData As DataSet
-        Dim lobjCol As DataTable
+        Dim lobjTable As DataTable
         Dim lstrConstring As String
         Dim lstrError As String = ""
         Dim lstrSQL As String
@@ -230,7 +229,6 @@ Public Class frmTeach
         'Check if item already exists
         lobjData = New DataSet
         lstrConstring = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & pstrDir & "Learn.MDB"
-        lstrSQL = ""
         lstrSQL = "SELECT * FROM tblSentence WHERE Word LIKE ?"
         lobjConnection = New OleDb.OleDbConnection(lstrConstring)
         lobjDataAdaptor = New OleDb.OleDbDataAdapter(lstrSQL, lobjConnection)
@@ -241,9 +239,9 @@ Public Class frmTeach
         lobjConnection.Open()
 
         lobjDataAdaptor.Fill(lobjData, "tblData")
-        lobjCol = lobjData.Tables(0)
+        lobjTable = lobjData.Tables(0)
 
-        If lobjCol.Rows.Count <> 0 Then
+        If lobjTable.Rows.Count <> 0 Then
             lstrError = lstrError & _
                         "The word '" & txtFilterInput.Text & _
                         "' to be learned/saved exists in current database. Do you want to Replace or update current word?" & vbNewLine
@@ -375,7 +373,7 @@ Public Class frmTeach
         Dim lintCtr As Integer = 0
         Dim lrowData As DataRow
         Dim lobjData As DataSet
-        Dim lobjCol As DataTable
+        Dim lobjTable As DataTable
         Dim lobjCmdDB As OleDb.OleDbCommand
         Dim lobjConnDB As OleDb.OleDbConnection
         Dim lstrConString As String
@@ -396,9 +394,9 @@ Public Class frmTeach
         lobjConnDB.Open()
         ladapDB.Fill(lobjData, "tblData")
         lobjConnDB.Close()
-        lobjCol = lobjData.Tables(0)
+        lobjTable = lobjData.Tables(0)
         txtReply.Text = "Possible replies:" & vbNewLine
-        For Each lrowData In lobjCol.Rows
+        For Each lrowData In lobjTable.Rows
             txtReply.Text = txtReply.Text & lrowData("ReplyText") & vbNewLine
             txtReply.Text = txtReply.Text & "Check Rude Cond:" & lrowData("CondRude") & vbNewLine
             txtReply.Text = txtReply.Text & "YesID:" & lrowData("CondYesID") & " , "

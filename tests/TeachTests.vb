@@ -99,7 +99,7 @@ Public Class TeachTests
         frm.btnAddNewID.PerformClick()
         frm.txtReply.Text = "Nice to see you again,"
         frm.lstAttributes.SelectedIndex = frm.lstAttributes.Items.IndexOf("User name")
-        CallPrivate(frm, "lstAttributes_SelectedIndexChanged", frm.lstAttributes, EventArgs.Empty)
+        CallPrivate(frm, "lstAttributes_Click", frm.lstAttributes, EventArgs.Empty)
         Assert.Equal("Nice to see you again,{name} ", frm.txtReply.Text)
         Assert.Equal("New ReplyID 1002 added successfully.", SaveReply(frm))
         Assert.Equal({"LastLearnReplyID", "1002"}, File.ReadAllLines(pstrDir & "LearnReplyID.txt"))
